@@ -77,7 +77,7 @@ Partial Public Class Formpaiban
 
 
             sh = New Security.Cryptography.SHA1CryptoServiceProvider
-            b = Text.Encoding.UTF8.GetBytes(macode)
+            b = System.Text.Encoding.UTF8.GetBytes(macode)
             c = sh.ComputeHash(b)
             ' This keeps only the first 8 characters of the 28-character Base64 form of the
             ' 20-byte SHA-1 digest.
@@ -89,7 +89,7 @@ Partial Public Class Formpaiban
             wj = My.Computer.FileSystem.ReadAllBytes(Application.StartupPath + "\auto_shifts_table.exe")
             sz = Convert.ToBase64String(wj)
 
-            b = Text.Encoding.UTF8.GetBytes(sz)
+            b = System.Text.Encoding.UTF8.GetBytes(sz)
             c = sh.ComputeHash(b)
 
             pdj = Mid(Convert.ToBase64String(c), 1, 8)
