@@ -284,13 +284,11 @@ Namespace Global.System.Data.OleDb
                 Return 1
             End If
             If keys.Count = 0 Then Throw New InvalidOperationException("Dynamic SQL generation for the " & If(row.RowState = DataRowState.Deleted, "DeleteCommand", "UpdateCommand") & " is not supported against a SelectCommand that does not return any key column information.")
-            Dim where = " WHERE " & String.Join(" AND ", keys.Select(Function(k, i) q(k) & " = @k" & i))
-            Dim keyValues = keys.Select(Function(k) row(k, DataRowVersion.Original))
-            If row.RowState = DataRowState.Deleted Then
-                Return Jet.Run(conn, "DELETE FROM " & q(table) & where.Replace("@k", "@v"), keyValues.ToList())
-            End If
-            Return Jet.Run(conn, "UPDATE " & q(table) & " SET " & String.Join(", ", data.Select(Function(c, i) q(c) & " = @v" & i)) &
-                           where.Replace("@k", "@v" & data.Count & "_"), data.Select(Function(c) row(c)).ToList(), keyValues.ToList())
+            Dim keyValues = keys.Select(Function(k) row(k, DataRowVersion.Original)).ToList()
+            Dim where = Function(first As Integer) " WHERE " & String.Join(" AND ", keys.Select(Function(k, i) q(k) & " = @v" & (first + i)))
+            If row.RowState = DataRowState.Deleted Then Return Jet.Run(conn, "DELETE FROM " & q(table) & where(0), keyValues)
+            Return Jet.Run(conn, "UPDATE " & q(table) & " SET " & String.Join(", ", data.Select(Function(c, i) q(c) & " = @v" & i)) & where(data.Count),
+                           data.Select(Function(c) row(c)).Concat(keyValues).ToList())
         End Function
     End Class
 
@@ -305,19 +303,19 @@ Namespace Global.System.Data.OleDb
             Dim masked As New Text.StringBuilder
             Dim i = 0
             While i < sql.Length
-                Dim close = "'[`#".IndexOf(sql(i)) ' which literal opens here: its closing mark is "']`#"(close)
-                If close < 0 Then
+                Dim kind = "'[`#".IndexOf(sql(i)) ' the literal opened here, closed by "']`#"(kind)
+                If kind < 0 Then
                     masked.Append(sql(i))
                     i += 1
                     Continue While
                 End If
-                Dim j = sql.IndexOf("']`#"(close), i + 1)
-                While close = 0 AndAlso j > 0 AndAlso j + 1 < sql.Length AndAlso sql(j + 1) = "'"c
+                Dim j = sql.IndexOf("']`#"(kind), i + 1)
+                While kind = 0 AndAlso j > 0 AndAlso j + 1 < sql.Length AndAlso sql(j + 1) = "'"c
                     j = sql.IndexOf("'"c, j + 2)
                 End While
                 If j < 0 Then Throw New InvalidOperationException("Syntax error in query expression '" & sql & "'.")
                 Dim literal = sql.Substring(i, j - i + 1)
-                If close = 3 Then literal = "'" & Jet.DateText(Jet.ParseDate(literal.Trim("#"c))) & "'"
+                If kind = 3 Then literal = "'" & Jet.DateText(Jet.ParseDate(literal.Trim("#"c))) & "'"
                 masked.Append(Mask(literal))
                 i = j + 1
             End While
@@ -371,9 +369,14 @@ Namespace Global.System.Data.OleDb
         ' A stored date, or a #date# literal written with CStr (current culture).
         Public Function ParseDate(text As String) As Date
             Dim d As Date
-            If Date.TryParseExact(text.Trim(), DateFormat, CultureInfo.InvariantCulture, DateTimeStyles.None, d) Then Return d
-            If Date.TryParse(text, CultureInfo.CurrentCulture, DateTimeStyles.None, d) Then Return d
-            Return Date.Parse(text, CultureInfo.InvariantCulture)
+            If TryParseDate(text, d) Then Return d
+            Throw New FormatException("'" & text & "' is not a date.")
+        End Function
+
+        Private Function TryParseDate(text As String, ByRef d As Date) As Boolean
+            Return Date.TryParseExact(text.Trim(), DateFormat, CultureInfo.InvariantCulture, DateTimeStyles.None, d) OrElse
+                   Date.TryParse(text, CultureInfo.CurrentCulture, DateTimeStyles.None, d) OrElse
+                   Date.TryParse(text, CultureInfo.InvariantCulture, DateTimeStyles.None, d)
         End Function
 
         ' A .NET value as SQLite stores it.
@@ -422,33 +425,25 @@ Namespace Global.System.Data.OleDb
             Return result
         End Function
 
-        Private Function Command(conn As OleDbConnection, sql As String, ParamArray values() As IList(Of Object)) As SqliteCommand
+        ' An SQLite command with @v0, @v1, ... bound to the values.
+        Private Function Command(conn As OleDbConnection, sql As String, values As IList(Of Object)) As SqliteCommand
             Dim c = conn.Inner.CreateCommand()
             c.CommandText = sql
-            Dim i = 0
-            For Each list In values
-                For Each v In list
-                    c.Parameters.Add(New SqliteParameter("@v" & i, ToDb(v)))
-                    i += 1
-                Next
+            For i = 0 To values.Count - 1
+                c.Parameters.Add(New SqliteParameter("@v" & i, ToDb(values(i))))
             Next
             Return c
         End Function
 
-        ' Runs one SQLite statement with @v0, @v1, ... bound to values; answers the rows changed.
-        Public Function Run(conn As OleDbConnection, sql As String, ParamArray values() As IList(Of Object)) As Integer
-            If values.Length = 2 Then
-                ' UPDATE by key: the key marks are "@v<n>_<i>", renumbered to follow the data.
-                Dim n = values(0).Count
-                sql = Regex.Replace(sql, "@v" & n & "_(\d+)", Function(m) "@v" & (n + CInt(m.Groups(1).Value)))
-            End If
+        ' Runs one SQLite statement; answers the number of rows changed.
+        Public Function Run(conn As OleDbConnection, sql As String, values As IList(Of Object)) As Integer
             Using c = Command(conn, sql, values)
                 Return c.ExecuteNonQuery()
             End Using
         End Function
 
         Public Function Scalar(conn As OleDbConnection, sql As String) As Object
-            Using c = Command(conn, sql)
+            Using c = Command(conn, sql, {})
                 Return c.ExecuteScalar()
             End Using
         End Function
@@ -476,11 +471,14 @@ Namespace Global.System.Data.OleDb
                 End While
                 For i = 0 To names.Count - 1
                     Dim sample = rows.Select(Function(v) v(i)).FirstOrDefault(Function(v) v IsNot Nothing AndAlso Not IsDBNull(v))
+                    Dim type = ColumnType(declared(i), sample)
+                    ' A date column holding other text (which Jet could not hold) is read as text.
+                    If type Is GetType(Date) AndAlso rows.Any(Function(v) TypeOf v(i) Is String AndAlso Not TryParseDate(CStr(v(i)), Nothing)) Then type = GetType(String)
                     Dim name = names(i)
                     While table.Columns.Contains(name)
                         name &= "1"
                     End While
-                    table.Columns.Add(name, ColumnType(declared(i), sample))
+                    table.Columns.Add(name, type)
                 Next
                 For Each v In rows
                     table.Rows.Add(v.Select(Function(x, i) FromDb(x, table.Columns(i).DataType)).ToArray())
