@@ -125,7 +125,6 @@ Partial Class Formbancizu
         '
         Me.bs.DataMember = "banci"
         Me.bs.DataSource = Me.PaibanDataSet
-        Me.bs.Sort = "qishishijian"
         '
         'BanciTableAdapter
         '
@@ -270,6 +269,7 @@ Partial Class Formbancizu
         CType(Me.PaibanDataSet, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.bs, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.bsrule, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.bs.Sort = "qishishijian"
         Me.ContextMenuStrip1.ResumeLayout(False)
         Me.ResumeLayout(False)
         Me.PerformLayout()

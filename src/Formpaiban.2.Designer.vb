@@ -519,7 +519,6 @@ Partial Class Formpaiban
         '
         Me.bsbanci.DataMember = "banci"
         Me.bsbanci.DataSource = Me.PaibanDataSet
-        Me.bsbanci.Sort = "qishishijian"
         '
         'BanciTableAdapter
         '
@@ -602,6 +601,7 @@ Partial Class Formpaiban
         CType(Me.bstiaojian, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.bsmap, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PaibanDataSet1BindingSource, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.bsbanci.Sort = "qishishijian"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

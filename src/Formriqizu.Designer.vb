@@ -187,7 +187,6 @@ Partial Class Formriqizu
         '
         Me.bs.DataMember = "riqileixing"
         Me.bs.DataSource = Me.PaibanDataSet
-        Me.bs.Sort = "riqi"
         '
         'RiqizuTableAdapter
         '
@@ -545,6 +544,7 @@ Partial Class Formriqizu
         CType(Me.bs, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.bsrule, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.bsbanci, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.bs.Sort = "riqi"
         Me.GroupBox1.ResumeLayout(False)
         Me.GroupBox1.PerformLayout()
         Me.GroupBox2.ResumeLayout(False)

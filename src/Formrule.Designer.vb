@@ -365,7 +365,6 @@ Partial Class Formrule
         '
         Me.bsbanci.DataMember = "banci"
         Me.bsbanci.DataSource = Me.PaibanDataSet
-        Me.bsbanci.Sort = "qishishijian"
         '
         'BanciTableAdapter
         '
@@ -526,6 +525,7 @@ Partial Class Formrule
         CType(Me.bsriqizu, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.bsbancizu, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.bstaizhan, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.bsbanci.Sort = "qishishijian"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

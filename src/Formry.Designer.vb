@@ -88,7 +88,6 @@ Partial Class Formry
         '
         Me.bs.DataMember = "jibenxinxi"
         Me.bs.DataSource = Me.PaibanDataSet
-        Me.bs.Sort = "idid"
         '
         'PaibanDataSet
         '
@@ -256,6 +255,7 @@ Partial Class Formry
         CType(Me.DataSet, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.bsrule, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.bsrenyuanzu, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.bs.Sort = "idid"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

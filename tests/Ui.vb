@@ -12,7 +12,6 @@ Public Module Ui
     Public ReadOnly Answers As New Queue(Of DialogResult)
     Private ReadOnly handlers As New List(Of Func(Of Form, Boolean))
     Private host As Control
-    Private busy As Boolean
 
     Public Sub Run(ByVal action As Action)
         If host Is Nothing Then Start()
@@ -27,11 +26,11 @@ Public Module Ui
         If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
     End Sub
 
-    ''' <summary>Runs handler on the first open form of type T that appears.</summary>
+    ''' <summary>Runs handler, from the message loop, on the first open form of type T that appears.</summary>
     Public Sub WhenShown(Of T As Form)(ByVal handler As Action(Of T))
         handlers.Add(Function(f As Form)
                          If TypeOf f IsNot T OrElse Not f.Visible Then Return False
-                         handler(CType(f, T))
+                         f.BeginInvoke(handler, f)
                          Return True
                      End Function)
     End Sub
@@ -83,16 +82,10 @@ Public Module Ui
                 f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.Yes)
             End If
         Next
-        If busy Then Exit Sub
-        busy = True
-        Try
-            For Each f As Form In OpenForms()
-                For Each handler In handlers.ToArray()
-                    If handler(f) Then handlers.Remove(handler)
-                Next
+        For Each f As Form In OpenForms()
+            For Each handler In handlers.ToArray()
+                If handler(f) Then handlers.Remove(handler)
             Next
-        Finally
-            busy = False
-        End Try
+        Next
     End Sub
 End Module
