@@ -105,7 +105,7 @@ Partial Class Formrule
         'bs
         '
         Me.bs.DataMember = "paichutiaojian"
-        Me.bs.DataSource = Me.PaibanDataSetBindingSource
+        Me.bs.DataSource = Me.PaibanDataSet
         '
         'PaibanDataSetBindingSource
         '

@@ -48,6 +48,11 @@ Public Module Ui
             End Sub)
     End Sub
 
+    ''' <summary>A Friend control or component of a window, found by name.</summary>
+    Public Function Part(ByVal window As Object, ByVal name As String) As Object
+        Return window.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(window)
+    End Function
+
     Private Function OpenForms() As List(Of Form)
         Dim list As New List(Of Form)
         For Each f As Form In Application.OpenForms
