@@ -741,6 +741,7 @@ Public Class Formbanci
         temp(22) = drv.Row("xinshui")
         temp(23) = drv.Row("abmin")
         temp(24) = drv.Row("abmax")
+        temp(25) = drv.Row("jiange")
         ididmapindex = ididmapindex + 1
         ididmap(ididmapindex, 0) = drv.Row("idid")
 
@@ -772,6 +773,7 @@ Public Class Formbanci
         temp2(22) = drv.Row("xinshui")
         temp2(23) = drv.Row("abmin")
         temp2(24) = drv.Row("abmax")
+        temp2(25) = drv.Row("jiange")
         ididmap(ididmapindex, 1) = drv.Row("idid")
 
 
@@ -800,6 +802,7 @@ Public Class Formbanci
         drv.Row("xinshui") = temp(22)
         drv.Row("abmin") = temp(23)
         drv.Row("abmax") = temp(24)
+        drv.Row("jiange") = temp(25)
 
 
         BanciBindingSource.MoveNext()
@@ -829,6 +832,7 @@ Public Class Formbanci
         drv.Row("xinshui") = temp2(22)
         drv.Row("abmin") = temp2(23)
         drv.Row("abmax") = temp2(24)
+        drv.Row("jiange") = temp2(25)
         ' Leaves the current position on the row that now holds the moved shift, so repeated
         ' clicks keep moving the same shift.
         BanciBindingSource.MovePrevious()
@@ -874,6 +878,7 @@ Public Class Formbanci
         temp(22) = drv.Row("xinshui")
         temp(23) = drv.Row("abmin")
         temp(24) = drv.Row("abmax")
+        temp(25) = drv.Row("jiange")
         ididmapindex = ididmapindex + 1
         ididmap(ididmapindex, 0) = drv.Row("idid")
 
@@ -904,6 +909,7 @@ Public Class Formbanci
         temp2(22) = drv.Row("xinshui")
         temp2(23) = drv.Row("abmin")
         temp2(24) = drv.Row("abmax")
+        temp2(25) = drv.Row("jiange")
         ididmap(ididmapindex, 1) = drv.Row("idid")
 
         drv.Row("name") = temp(0)
@@ -931,6 +937,7 @@ Public Class Formbanci
         drv.Row("xinshui") = temp(22)
         drv.Row("abmin") = temp(23)
         drv.Row("abmax") = temp(24)
+        drv.Row("jiange") = temp(25)
 
         BanciBindingSource.MovePrevious()
         drv = BanciBindingSource.Current
@@ -959,6 +966,7 @@ Public Class Formbanci
         drv.Row("xinshui") = temp2(22)
         drv.Row("abmin") = temp2(23)
         drv.Row("abmax") = temp2(24)
+        drv.Row("jiange") = temp2(25)
 
 
         ' Follows the moved shift down to its new position.

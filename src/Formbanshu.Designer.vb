@@ -23,8 +23,8 @@ Partial Class Formbanshu
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
-        Me.DataGridView1 = New System.Windows.Forms.DataGridView
-        Me.DataGridView2 = New System.Windows.Forms.DataGridView
+        Me.DataGridView1 = New DataBoundGridView
+        Me.DataGridView2 = New DataBoundGridView
         Me.con = New System.Data.OleDb.OleDbConnection
         Me.bsbanci = New System.Windows.Forms.BindingSource(Me.components)
         Me.PaibanDataSet = New auto_shifts_table.paibanDataSet

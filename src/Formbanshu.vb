@@ -112,7 +112,7 @@ Public Class Formbanshu
         da.DeleteCommand = Nothing
         cb = New OleDb.OleDbCommandBuilder(da)
 
-        ds.Tables.Clear()
+        ds1.Tables.Clear()
         con.Open()
         da.Fill(ds1, "lxbsmap")
         con.Close()

@@ -5,7 +5,7 @@ Partial Class Formpaiban
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Formpaiban))
-        Me.DataGridView1 = New System.Windows.Forms.DataGridView
+        Me.DataGridView1 = New DataBoundGridView
         Me.IdidDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.RiqiDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.BanciIDIDDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn
@@ -20,7 +20,7 @@ Partial Class Formpaiban
         Me.OleDbCommandBuilder1 = New System.Data.OleDb.OleDbCommandBuilder
         Me.con = New System.Data.OleDb.OleDbConnection
         Me.DataSettemp = New System.Data.DataSet
-        Me.DataGridView2 = New System.Windows.Forms.DataGridView
+        Me.DataGridView2 = New DataBoundGridView
         Me.IdidDataGridViewTextBoxColumn1 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.RiqiDataGridViewTextBoxColumn1 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.BanciIDIDDataGridViewTextBoxColumn1 = New System.Windows.Forms.DataGridViewTextBoxColumn

@@ -418,8 +418,8 @@ Partial Public Class Formpaiban
         Dim shijianmap(,) As Integer
         Dim renyuanzu() As Integer
         Dim texingzu() As Integer
-        ' Sized as shifts × people and maps × people, and read only by position in the summary
-        ' below.
+        ' Sized as shifts × people and maps × people, filled from lxbs and lxbsmap and read by
+        ' position in the summary below.
         ReDim shijian(bsbanci.Count - 1, bsrenyuan.Count - 1)
         ReDim shijianmap(bsmap.Count - 1, bsrenyuan.Count - 1)
         ReDim renyuanzu(bsrenyuan.Count - 1)
@@ -1547,6 +1547,18 @@ bianji:
         Me.Button7.Visible = True
         '返回：在排班完毕之后，再更新所有的人员的信息一遍。
         Me.JibenxinxiTableAdapter.Fill(PaibanDataSet.jibenxinxi)
+        ' The counts per shift and per map are lxbs and lxbsmap, whose rows were added in bsrenyuan order.
+        dataset3 = New DataSet
+        ad.SelectCommand.CommandText = "select * from lxbs,lxbsmap where lxbs.renmingidid = lxbsmap.renmingidid order by lxbs.idid"
+        ad.Fill(dataset3, "lxbs")
+        For i = 0 To Me.bsrenyuan.Count - 1
+            For j = 0 To Me.bsbanci.Count - 1
+                shijian(j, i) = dataset3.Tables("lxbs").Rows(i)("col" & Me.bsbanci(j)("idid"))
+            Next j
+            For j = 0 To Me.bsmap.Count - 1
+                shijianmap(j, i) = dataset3.Tables("lxbs").Rows(i)("colmap" & Me.bsmap(j)("idid"))
+            Next j
+        Next i
 
         ' 下面是统计每一个人员在各班次的计数。
         Dim jj As Integer

@@ -34,7 +34,7 @@ Public Class Formrule
                         ' Stored ids are wrapped in "@", for example "@17@"; stripping them gives
                         ' "17" to match against idid.
                         Me.bsrenyuanzu.Position = Me.bsrenyuanzu.Find("idid", drv.Row("renyuanidid").ToString.Replace("@", ""))
-                        If Me.bsrenyuanzu.Position = -1 Then
+                        If Me.bsrenyuanzu.Find("idid", drv.Row("renyuanidid").ToString.Replace("@", "")) = -1 Then
                             ' RemoveCurrent marks the rule row deleted in the DataSet, so a rule
                             ' whose employee or group no longer exists is deleted from the
                             ' database by the next Update, on Save or on closing. Continue For
@@ -47,7 +47,7 @@ Public Class Formrule
                         drv.Row("renyuan") = drv1.Row("name")
                     Else
                         Me.bsrenyuan.Position = Me.bsrenyuan.Find("idid", drv.Row("renyuanidid").ToString.Replace("@", ""))
-                        If Me.bsrenyuan.Position = -1 Then
+                        If Me.bsrenyuan.Find("idid", drv.Row("renyuanidid").ToString.Replace("@", "")) = -1 Then
                             Me.bs.RemoveCurrent()
                             Continue For
                         End If
@@ -63,7 +63,7 @@ Public Class Formrule
                     ' itself as "@yyyy-MM-dd@"; only date groups are looked up.
                     If drv.Row("xuandingriqizu") = True Then
                         Me.bsriqizu.Position = Me.bsriqizu.Find("idid", drv.Row("riqiidid").ToString.Replace("@", ""))
-                        If Me.bsriqizu.Position = -1 Then
+                        If Me.bsriqizu.Find("idid", drv.Row("riqiidid").ToString.Replace("@", "")) = -1 Then
                             Me.bs.RemoveCurrent()
                             Continue For
                         End If
@@ -77,7 +77,7 @@ Public Class Formrule
                     Dim drv1 As System.Data.DataRowView
                     If drv.Row("xuandingbancizu") = True Then
                         Me.bsbancizu.Position = Me.bsbancizu.Find("idid", drv.Row("banciidid").ToString.Replace("@", ""))
-                        If Me.bsbancizu.Position = -1 Then
+                        If Me.bsbancizu.Find("idid", drv.Row("banciidid").ToString.Replace("@", "")) = -1 Then
                             Me.bs.RemoveCurrent()
                             Continue For
                         End If
@@ -85,7 +85,7 @@ Public Class Formrule
                         drv.Row("banci") = drv1.Row("bancizumingcheng")
                     Else
                         Me.bsbanci.Position = Me.bsbanci.Find("idid", drv.Row("banciidid").ToString.Replace("@", ""))
-                        If Me.bsbanci.Position = -1 Then
+                        If Me.bsbanci.Find("idid", drv.Row("banciidid").ToString.Replace("@", "")) = -1 Then
                             Me.bs.RemoveCurrent()
                             Continue For
                         End If

@@ -224,8 +224,8 @@ Public Class Formry
 
         ididsw()
 
-        Button5.Enabled = False
-        Button6.Enabled = False
+        Button5.Enabled = True
+        Button6.Enabled = True
     End Sub
 
     Private Sub CBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)

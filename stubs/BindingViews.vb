@@ -1,11 +1,22 @@
-' Stand-in for two faults of Mono's Windows Forms with rows added through a BindingSource:
+' Stand-in for faults of Mono's Windows Forms with rows bound through a BindingSource:
 ' - Mono's BindingSource.AddNew leaves its position where it was, where .NET's moves it to the new
 '   row (the forms read the new row as bs.Current and save it with bs.EndEdit);
 ' - when the new row is committed, the DataView announces it once more with ItemAdded although
 '   no item was added; .NET's grid ignores that, Mono's adds a second grid row for it, and the
 '   forms then read a row that has no data behind it.
+' - the first row added to an empty list takes position 0 before Mono's grid has a row for it, so
+'   the grid keeps no current row (the forms act on DataGridView1.CurrentRow after adding).
+' - DataGridView.Rows.Remove on a bound grid drops the grid row but leaves its item in the list
+'   (.NET deletes the item); the forms delete employees, groups, shifts and rules that way.
+' - a bound grid adds its rows without raising RowsAdded (.NET raises it), so the forms' serial
+'   number columns stay empty.
+' - a bound grid that loses the focus keeps the edit of its current row open (.NET's row validation
+'   ends it), so a row added and typed in is not in the table when a Save button is clicked.
 ' The typed DataSet therefore hands its binding sources views that move the binding sources to
-' the row they add and pass on only the ItemAdded events that add an item.
+' the row they add (announcing the position again when it was already there) and pass on only the
+' ItemAdded events that add an item; they also watch the grids bound to them, deleting the item of
+' a row a grid dropped, raising RowsAdded for the rows a grid adds, and ending the current row's
+' edit when a grid loses the focus.
 Imports System.ComponentModel
 
 Partial Public Class paibanDataSet
@@ -92,6 +103,7 @@ Partial Public Class paibanDataSet
     Private Class BindingView
         Inherits DataView
         Private announced As Integer
+        Private ReadOnly watched As New List(Of System.Windows.Forms.DataGridView)
 
         Public Sub New(ByVal table As DataTable)
             MyBase.New(table)
@@ -102,7 +114,13 @@ Partial Public Class paibanDataSet
             Dim row As DataRowView = MyBase.AddNew()
             Dim listeners As [Delegate] = GetType(DataView).GetField("_onListChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Me)
             For Each listener In listeners.GetInvocationList()
-                If TypeOf listener.Target Is System.Windows.Forms.BindingSource Then CType(listener.Target, System.Windows.Forms.BindingSource).Position = Count - 1
+                If TypeOf listener.Target IsNot System.Windows.Forms.BindingSource Then Continue For
+                Dim source = CType(listener.Target, System.Windows.Forms.BindingSource)
+                If source.Position <> Count - 1 Then
+                    source.Position = Count - 1
+                Else
+                    GetType(System.Windows.Forms.CurrencyManager).GetMethod("OnPositionChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(source.CurrencyManager, {EventArgs.Empty})
+                End If
             Next
             Return row
         End Function
@@ -111,6 +129,75 @@ Partial Public Class paibanDataSet
             If e.ListChangedType = ListChangedType.ItemAdded AndAlso Count = announced Then Exit Sub
             announced = Count
             MyBase.OnListChanged(e)
+            If watched Is Nothing Then Exit Sub ' while DataView's constructor runs
+            WatchGrids()
+            If e.ListChangedType = ListChangedType.ItemDeleted OrElse e.ListChangedType = ListChangedType.ItemChanged Then Exit Sub ' the grid's rows stay
+            For Each grid In watched
+                Dim rows = grid.Rows.Count - If(grid.NewRowIndex >= 0, 1, 0)
+                If rows = 0 Then Continue For
+                Dim added = If(e.ListChangedType = ListChangedType.ItemAdded, New System.Windows.Forms.DataGridViewRowsAddedEventArgs(rows - 1, 1), New System.Windows.Forms.DataGridViewRowsAddedEventArgs(0, rows))
+                GetType(System.Windows.Forms.DataGridView).GetMethod("OnRowsAdded", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {added})
+            Next
+        End Sub
+
+        ''' <summary>Watches the rows of every grid bound through a binding source to this view.</summary>
+        Private Sub WatchGrids()
+            Dim listeners As [Delegate] = GetType(DataView).GetField("_onListChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Me)
+            If listeners Is Nothing Then Exit Sub
+            For Each listener In listeners.GetInvocationList()
+                If TypeOf listener.Target IsNot System.Windows.Forms.BindingSource Then Continue For
+                Dim manager = CType(listener.Target, System.Windows.Forms.BindingSource).CurrencyManager
+                For Each grid In GridsOf(manager)
+                    If watched.Contains(grid) Then Continue For
+                    watched.Add(grid)
+                    Dim current = grid
+                    AddHandler grid.Rows.CollectionChanged, Sub(sender, change) RowRemoved(current, manager, change)
+                    AddHandler grid.Validating, Sub(sender, e) EndRowEdit(current, manager)
+                Next
+            Next
+        End Sub
+
+        ''' <summary>Ends the edit of the grid's current cell, then of its current row, as .NET's row validation does.</summary>
+        Private Shared Sub EndRowEdit(ByVal grid As System.Windows.Forms.DataGridView, ByVal manager As System.Windows.Forms.CurrencyManager)
+            IO.File.AppendAllText("/tmp/dbg41.txt", "validating edit=" & grid.IsCurrentCellInEditMode & " cell=" & If(grid.CurrentCell Is Nothing, "-", grid.CurrentCell.RowIndex & "," & grid.CurrentCell.ColumnIndex & "=" & Convert.ToString(grid.CurrentCell.Value)) & " pos=" & manager.Position & vbLf)
+            grid.EndEdit()
+            IO.File.AppendAllText("/tmp/dbg41.txt", " after endedit cell=" & If(grid.CurrentCell Is Nothing, "-", Convert.ToString(grid.CurrentCell.Value)) & " item=" & Convert.ToString(CType(manager.Current, DataRowView)(1)) & vbLf)
+            If manager.Position >= 0 Then manager.EndCurrentEdit()
+        End Sub
+
+        Private Shared Function GridsOf(ByVal manager As System.Windows.Forms.CurrencyManager) As List(Of System.Windows.Forms.DataGridView)
+            Dim grids As New List(Of System.Windows.Forms.DataGridView)
+            Dim listeners As [Delegate] = GetType(System.Windows.Forms.CurrencyManager).GetField("ListChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(manager)
+            If listeners Is Nothing Then Return grids
+            For Each listener In listeners.GetInvocationList()
+                If TypeOf listener.Target Is System.Windows.Forms.DataGridView Then grids.Add(listener.Target)
+            Next
+            Return grids
+        End Function
+
+        ''' <summary>
+        ''' When the grid dropped a row whose item is still listed, deletes that item as .NET does,
+        ''' without telling the grid, which has no row for it any more.
+        ''' </summary>
+        Private Sub RowRemoved(ByVal grid As System.Windows.Forms.DataGridView, ByVal manager As System.Windows.Forms.CurrencyManager, ByVal change As CollectionChangeEventArgs)
+            If change.Action <> CollectionChangeAction.Remove OrElse grid.DataSource Is Nothing Then Exit Sub
+            Dim rows = grid.Rows.Count - If(grid.NewRowIndex >= 0, 1, 0)
+            If rows >= manager.Count Then Exit Sub
+            Dim own As New List(Of ListChangedEventHandler)
+            Dim listeners As [Delegate] = GetType(System.Windows.Forms.CurrencyManager).GetField("ListChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(manager)
+            For Each listener In listeners.GetInvocationList()
+                If listener.Target Is grid Then own.Add(listener)
+            Next
+            For Each handler In own
+                RemoveHandler manager.ListChanged, handler
+            Next
+            Try
+                manager.RemoveAt(CType(change.Element, System.Windows.Forms.DataGridViewRow).Index)
+            Finally
+                For Each handler In own
+                    AddHandler manager.ListChanged, handler
+                Next
+            End Try
         End Sub
     End Class
 End Class

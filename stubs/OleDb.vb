@@ -326,6 +326,9 @@ Namespace Global.System.Data.OleDb
             s = Regex.Replace(s, "\bfalse\b", "0", RegexOptions.IgnoreCase)
             ' Jet's True is -1, SQLite's 1: "0 - (a = b)" is 1 when a = b in Jet.
             s = Regex.Replace(s, "\(\s*0\s*-\s*(?=(not\s*)?\()", "(0+", RegexOptions.IgnoreCase)
+            ' Jet sorts by a number in ORDER BY as by any value (so not at all); SQLite reads it as a
+            ' column's position, unless it is an expression: "order by 1, a" becomes "order by (1+0), a".
+            s = Regex.Replace(s, "\border\s+by\s[^)]*", Function(m) Regex.Replace(m.Value, "(\bby\s+|,)(\s*)(\d+)(?=\s*(,|$))", "$1$2($3+0)", RegexOptions.IgnoreCase), RegexOptions.IgnoreCase)
             Dim fmt = Regex.Match(s, "\bformat\s*\(", RegexOptions.IgnoreCase)
             While fmt.Success
                 ' format(x, 'yyyy-MM-dd') becomes strftime('%Y-%m-%d', x)

@@ -35,6 +35,15 @@ Public Module Ui
                      End Function)
     End Sub
 
+    ''' <summary>Runs handler on the first open form whose type is named typeName, for Mono's own windows such as a file dialog's "DialogForm".</summary>
+    Public Sub WhenShown(ByVal typeName As String, ByVal handler As Action(Of Form))
+        handlers.Add(Function(f As Form)
+                         If f.GetType().Name <> typeName OrElse Not f.Visible Then Return False
+                         f.BeginInvoke(handler, f)
+                         Return True
+                     End Function)
+    End Sub
+
     ''' <summary>Clears the recorded messages and answers, and closes every open window.</summary>
     Public Sub Reset()
         Run(Sub()
