@@ -20,7 +20,7 @@ Partial Class Formrule
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
-        Me.DataGridView1 = New DataBoundGridView
+        Me.DataGridView1 = New System.Windows.Forms.DataGridView
         Me.bs = New System.Windows.Forms.BindingSource(Me.components)
         Me.PaibanDataSetBindingSource = New System.Windows.Forms.BindingSource(Me.components)
         Me.PaibanDataSet = New auto_shifts_table.paibanDataSet

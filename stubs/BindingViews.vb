@@ -159,9 +159,7 @@ Partial Public Class paibanDataSet
 
         ''' <summary>Ends the edit of the grid's current cell, then of its current row, as .NET's row validation does.</summary>
         Private Shared Sub EndRowEdit(ByVal grid As System.Windows.Forms.DataGridView, ByVal manager As System.Windows.Forms.CurrencyManager)
-            IO.File.AppendAllText("/tmp/dbg41.txt", "validating edit=" & grid.IsCurrentCellInEditMode & " cell=" & If(grid.CurrentCell Is Nothing, "-", grid.CurrentCell.RowIndex & "," & grid.CurrentCell.ColumnIndex & "=" & Convert.ToString(grid.CurrentCell.Value)) & " pos=" & manager.Position & vbLf)
             grid.EndEdit()
-            IO.File.AppendAllText("/tmp/dbg41.txt", " after endedit cell=" & If(grid.CurrentCell Is Nothing, "-", Convert.ToString(grid.CurrentCell.Value)) & " item=" & Convert.ToString(CType(manager.Current, DataRowView)(1)) & vbLf)
             If manager.Position >= 0 Then manager.EndCurrentEdit()
         End Sub
 

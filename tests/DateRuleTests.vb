@@ -6,10 +6,11 @@ Public Class DateRuleTests
         Db.Fresh()
     End Sub
 
+    ''' <summary>Opens a window from the main window's menu and returns its default instance.</summary>
     Private Function Open(Of T As Form)(ByVal item As String) As T
         MyProject.Forms.Form1.Show()
         CType(Ui.Part(MyProject.Forms.Form1, item & "ToolStripMenuItem"), ToolStripMenuItem).PerformClick()
-        Return Application.OpenForms(item)
+        Return CallByName(MyProject.Forms, item, CallType.Get)
     End Function
 
     ''' <summary>Sets the date range through Formtime: 2027-03-01 (a Monday) to 2027-03-14.</summary>
