@@ -133,7 +133,7 @@ Partial Public Class paibanDataSet
             WatchGrids()
             If e.ListChangedType = ListChangedType.ItemDeleted OrElse e.ListChangedType = ListChangedType.ItemChanged Then Exit Sub ' the grid's rows stay
             For Each grid In watched
-                Dim rows = grid.Rows.Count - If(grid.NewRowIndex >= 0, 1, 0)
+                Dim rows = BoundRows(grid)
                 If rows = 0 Then Continue For
                 Dim added = If(e.ListChangedType = ListChangedType.ItemAdded, New System.Windows.Forms.DataGridViewRowsAddedEventArgs(rows - 1, 1), New System.Windows.Forms.DataGridViewRowsAddedEventArgs(0, rows))
                 GetType(System.Windows.Forms.DataGridView).GetMethod("OnRowsAdded", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {added})
@@ -163,6 +163,17 @@ Partial Public Class paibanDataSet
             If manager.Position >= 0 Then manager.EndCurrentEdit()
         End Sub
 
+        ''' <summary>The grid's "new row" placeholder, if it has one.</summary>
+        Private Shared Function EditingRow(ByVal grid As System.Windows.Forms.DataGridView) As System.Windows.Forms.DataGridViewRow
+            Return GetType(System.Windows.Forms.DataGridView).GetField("editing_row", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(grid)
+        End Function
+
+        ''' <summary>The grid's rows that stand for list items.</summary>
+        Private Shared Function BoundRows(ByVal grid As System.Windows.Forms.DataGridView) As Integer
+            Dim editing = EditingRow(grid)
+            Return grid.Rows.Count - If(editing IsNot Nothing AndAlso grid.Rows.Contains(editing), 1, 0)
+        End Function
+
         Private Shared Function GridsOf(ByVal manager As System.Windows.Forms.CurrencyManager) As List(Of System.Windows.Forms.DataGridView)
             Dim grids As New List(Of System.Windows.Forms.DataGridView)
             Dim listeners As [Delegate] = GetType(System.Windows.Forms.CurrencyManager).GetField("ListChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(manager)
@@ -178,9 +189,8 @@ Partial Public Class paibanDataSet
         ''' without telling the grid, which has no row for it any more.
         ''' </summary>
         Private Sub RowRemoved(ByVal grid As System.Windows.Forms.DataGridView, ByVal manager As System.Windows.Forms.CurrencyManager, ByVal change As CollectionChangeEventArgs)
-            If change.Action <> CollectionChangeAction.Remove OrElse grid.DataSource Is Nothing Then Exit Sub
-            Dim rows = grid.Rows.Count - If(grid.NewRowIndex >= 0, 1, 0)
-            If rows >= manager.Count Then Exit Sub
+            If change.Action <> CollectionChangeAction.Remove OrElse grid.DataSource Is Nothing OrElse change.Element Is EditingRow(grid) Then Exit Sub
+            If BoundRows(grid) >= manager.Count Then Exit Sub
             Dim own As New List(Of ListChangedEventHandler)
             Dim listeners As [Delegate] = GetType(System.Windows.Forms.CurrencyManager).GetField("ListChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(manager)
             For Each listener In listeners.GetInvocationList()

@@ -274,7 +274,7 @@ Public Class ScheduleTests
     End Sub
 
     <Fact>
-    Public Sub ACustomOrderSortsByItsKeysOnlyWhenItsFirstKeyIsAnIntervalNotInUse()
+    Public Sub ACustomOrderWithAnUnusedIntervalFirstSortsByItsOtherKeys()
         Dim byDistance As List(Of String()) = Nothing, byCustom As List(Of String()) = Nothing
         Ui.Run(Sub()
                    Dim f = Build()
@@ -285,32 +285,5 @@ Public Class ScheduleTests
                    byCustom = Cells(f.DataGridView1)
                End Sub)
         Assert.Equal(byDistance, byCustom)
-    End Sub
-
-    <Fact>
-    Public Sub ScratchMapping()
-        Options("yes", "dateandweekday", "employee")
-        Db.Query("delete from banci")
-        Db.Query("update bancimap set name = 'Duty', yiju2 = 0, tbzx = '2', tbzd = '3' where idid = 1")
-        Db.Query("update bancimap set name = 'Off', yiju2 = -1 where idid = 2")
-        Shift("Day", "08:00", "16:00", False, 2, "Duty")
-        Shift("Night", "20:00", "08:00", True, 1, "Off")
-        Db.Query("insert into bancizu (bancizumingcheng, baohanbanci) values ('Both', '@@3@@4@@')")
-        Rule("@allemployee@", "limited_in", "@alldate@", "Both", "@allemployee@", "@alldate@", "@1@", True, True, True)
-        Rule("@allemployee@", "not_in", "2027-03-02", "@allshift@", "@allemployee@", "@2027-03-02@", "@allshift@", True, False, True)
-        Dim shown As List(Of String()) = Nothing
-        Ui.Run(Sub()
-                   Dim f = Build()
-                   shown = Cells(f.DataGridView1)
-                   f.RadioButton2.Checked = True
-                   shown.AddRange(Cells(f.DataGridView2))
-               End Sub)
-        For Each r In shown
-            Console.WriteLine(String.Join("|", r))
-        Next
-        Console.WriteLine("MSG " & String.Join(";", Ui.Messages))
-        For Each r As DataRow In Db.Query("select name, zhicheng from jibenxinxi").Rows
-            Console.WriteLine(r(0) & ": " & r(1))
-        Next
     End Sub
 End Class
