@@ -151,9 +151,11 @@ Public Class EmployeeTests
                    ChooseFile(f.sd, IO.Path.Combine(folder, "out.txt"))
                    f.Button8.PerformClick()
                End Sub)
+        Dim written = IO.File.ReadAllText(IO.Path.Combine(folder, "out.txt"))
+        IO.Directory.Delete(folder, True)
         Assert.Equal({"The name format is invalid."}, Ui.Messages)
         Assert.Equal({"Li", "Wang", "Zhao"}, Stored("select name from jibenxinxi order by idid"))
-        Assert.Equal("Li" & vbCrLf & "Wang" & vbCrLf & "Zhao" & vbCrLf, IO.File.ReadAllText(IO.Path.Combine(folder, "out.txt")))
+        Assert.Equal("Li" & vbCrLf & "Wang" & vbCrLf & "Zhao" & vbCrLf, written)
     End Sub
 
     <Fact>
