@@ -24,7 +24,7 @@ Partial Class Formmap
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Formmap))
-        Me.DataGridView1 = New System.Windows.Forms.DataGridView
+        Me.DataGridView1 = New EditorGridView
         Me.bsbanci = New System.Windows.Forms.BindingSource(Me.components)
         Me.PaibanDataSet = New auto_shifts_table.paibanDataSet
         Me.DataGridView2 = New System.Windows.Forms.DataGridView

@@ -119,13 +119,16 @@ Public Class ShiftTests
                    items.Add(String.Join(",", f.ComboBox1.Items.Cast(Of Object)))
                    PickDay(f, 1, "Weekend")
                    f.Button1.PerformClick()
+                   f.Close()
+                   items.Add(String.Join(",", Column(OpenShifts().DataGridView1, 4)))
+                   MyProject.Forms.Formbanci.Close()
                End Sub)
-        Assert.Equal({"@alldate@", "Weekend", "...Creat date_collection", "@alldate@,Weekend,Holidays,...Creat date_collection"}, items)
+        Assert.Equal({"@alldate@", "Weekend", "...Creat date_collection", "@alldate@,Weekend,Holidays,...Creat date_collection", "@alldate@,Weekend"}, items)
         Assert.Equal({"Day|@alldate@|@alldate@", "Night|Weekend|1"}, Values("select name, fenbu, biaoti from banci order by idid"))
     End Sub
 
     <Fact>
-    Public Sub DeleteAndMoveTakeEveryValueOfAShift()
+    Public Sub MovesTakeEveryValueOfAShiftAndDeleteRemovesIt()
         SeedShifts()
         Db.Query("insert into banci (name, qishishijian, zhongzhishijian, ciri, fenbu, biaoti, renshu, houju, qianju, xinshui, jiange) values ('Late', '12:00', '20:00', 0, '@alldate@', '@alldate@', 3, 10, 8, 120, 0)")
         Db.Query("insert into bancizu (bancizumingcheng, baohanbanci) values ('Days', '@@1@@')")
@@ -158,7 +161,6 @@ Public Class ShiftTests
                                      For row = 0 To 1
                                          m.DataGridView1.CurrentCell = m.DataGridView1.Rows(row).Cells(1)
                                          m.ComboBox1.SelectedItem = "Duty"
-                                         m.DataGridView1.CurrentCell = m.DataGridView1.Rows(row).Cells(0)
                                      Next
                                      m.Button3.PerformClick()
                                  End Sub)
@@ -168,16 +170,18 @@ Public Class ShiftTests
                    AddShift(f, "Day", "08:00", "16:00")
                    AddShift(f, "Night", "16:00", "00:00", True)
                    f.Button1.PerformClick()
-                   before = Values("select banci.name, bancimap.name from banci join bancimap on banci.bancimapid = bancimap.idid order by banci.idid")
+                   before = Values("select name from bancimap order by idid")
+                   before.AddRange(Values("select bancimapname from banci order by idid"))
                    f.CheckBox1.Checked = True
                    f.Button4.PerformClick()
                End Sub)
-        Assert.Equal({"Day|Day", "Night|Night"}, before)
+        Assert.Equal({"Day", "Night", "Day", "Night"}, before)
         Ui.Run(Sub() Assert.False(MyProject.Forms.Formmap.Visible))
         Assert.Equal({"yes"}, Values("select yingshe from setting1"))
-        Assert.Equal({"Day|Duty", "Night|Duty"}, Values("select banci.name, bancimap.name from banci join bancimap on banci.bancimapid = bancimap.idid order by banci.idid"))
+        Assert.Equal({"Day|Duty", "Night|Duty"}, Values("select name, bancimapname from banci order by idid"))
         Assert.Equal({"Day", "Night", "Duty"}, Values("select name from bancimap order by idid"))
     End Sub
+
     <Fact>
     Public Sub MappingOkRefusesAnEmptyOrRepeatedNameAndAMissingReportShift()
         SeedShifts()
@@ -300,26 +304,29 @@ Public Class ShiftTests
                                              shown = Column(MyProject.Forms.Formsettings.DataGridView1, 1)
                                              j.Button2.PerformClick()
                                          End Sub)
-        Ui.Run(Sub()
-                   MyProject.Forms.Form1.Show()
-                   MyProject.Forms.Form1.FormsettingsToolStripMenuItem.PerformClick()
-                   Dim f = MyProject.Forms.Formsettings
-                   f.RadioButton2.Checked = True
-                   f.RadioButton8.Checked = True
-                   f.TextBox1.Text = "43210"
-                   f.RadioButton10.Checked = True
-                   f.Button1.PerformClick()
-                   f.Button2.PerformClick()
-               End Sub)
-        Assert.Equal({"True", "True"}, shown)
-        Assert.Equal({"True|True"}, Values("select min(jiange), max(jiange) from banci"))
-        Assert.Equal({"onlydate", "custom", "43210", "employee"}, {settings.riqigeshi, settings.paiban_point, settings.dingzhi, settings.zongzuobiao})
-        Ui.Run(Sub()
-                   MyProject.Forms.Form1.FormsettingsToolStripMenuItem.PerformClick()
-                   Dim f = MyProject.Forms.Formsettings
-                   Assert.True(f.RadioButton2.Checked And f.RadioButton8.Checked And f.RadioButton10.Checked)
-               End Sub)
-        settings.riqigeshi = defaults(0) : settings.paiban_point = defaults(1) : settings.dingzhi = defaults(2) : settings.zongzuobiao = defaults(3)
-        settings.Save()
+        Try
+            Ui.Run(Sub()
+                       MyProject.Forms.Form1.Show()
+                       MyProject.Forms.Form1.FormsettingsToolStripMenuItem.PerformClick()
+                       Dim f = MyProject.Forms.Formsettings
+                       f.RadioButton2.Checked = True
+                       f.RadioButton8.Checked = True
+                       f.TextBox1.Text = "43210"
+                       f.RadioButton10.Checked = True
+                       f.Button1.PerformClick()
+                       f.Button2.PerformClick()
+                   End Sub)
+            Assert.Equal({"True", "True"}, shown)
+            Assert.Equal({"Day|True", "Night|True"}, Values("select name, jiange from banci order by idid"))
+            Assert.Equal({"onlydate", "custom", "43210", "employee"}, {settings.riqigeshi, settings.paiban_point, settings.dingzhi, settings.zongzuobiao})
+            Ui.Run(Sub()
+                       MyProject.Forms.Form1.FormsettingsToolStripMenuItem.PerformClick()
+                       Dim f = MyProject.Forms.Formsettings
+                       Assert.True(f.RadioButton2.Checked And f.RadioButton8.Checked And f.RadioButton10.Checked)
+                   End Sub)
+        Finally
+            settings.riqigeshi = defaults(0) : settings.paiban_point = defaults(1) : settings.dingzhi = defaults(2) : settings.zongzuobiao = defaults(3)
+            settings.Save()
+        End Try
     End Sub
 End Class
