@@ -112,10 +112,7 @@ Partial Public Class paibanDataSet
 
         Public Overrides Function AddNew() As DataRowView
             Dim row As DataRowView = MyBase.AddNew()
-            Dim listeners As [Delegate] = GetType(DataView).GetField("_onListChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Me)
-            For Each listener In listeners.GetInvocationList()
-                If TypeOf listener.Target IsNot System.Windows.Forms.BindingSource Then Continue For
-                Dim source = CType(listener.Target, System.Windows.Forms.BindingSource)
+            For Each source In BindingSources()
                 If source.Position <> Count - 1 Then
                     source.Position = Count - 1
                 Else
@@ -142,11 +139,8 @@ Partial Public Class paibanDataSet
 
         ''' <summary>Watches the rows of every grid bound through a binding source to this view.</summary>
         Private Sub WatchGrids()
-            Dim listeners As [Delegate] = GetType(DataView).GetField("_onListChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Me)
-            If listeners Is Nothing Then Exit Sub
-            For Each listener In listeners.GetInvocationList()
-                If TypeOf listener.Target IsNot System.Windows.Forms.BindingSource Then Continue For
-                Dim manager = CType(listener.Target, System.Windows.Forms.BindingSource).CurrencyManager
+            For Each source In BindingSources()
+                Dim manager = source.CurrencyManager
                 For Each grid In GridsOf(manager)
                     If watched.Contains(grid) Then Continue For
                     watched.Add(grid)
@@ -156,6 +150,17 @@ Partial Public Class paibanDataSet
                 Next
             Next
         End Sub
+
+        ''' <summary>The binding sources that listen to this view.</summary>
+        Private Function BindingSources() As List(Of System.Windows.Forms.BindingSource)
+            Dim sources As New List(Of System.Windows.Forms.BindingSource)
+            Dim listeners As [Delegate] = GetType(DataView).GetField("_onListChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Me)
+            If listeners Is Nothing Then Return sources
+            For Each listener In listeners.GetInvocationList()
+                If TypeOf listener.Target Is System.Windows.Forms.BindingSource Then sources.Add(listener.Target)
+            Next
+            Return sources
+        End Function
 
         ''' <summary>Ends the edit of the grid's current cell, then of its current row, as .NET's row validation does.</summary>
         Private Shared Sub EndRowEdit(ByVal grid As System.Windows.Forms.DataGridView, ByVal manager As System.Windows.Forms.CurrencyManager)
