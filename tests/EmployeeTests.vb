@@ -33,14 +33,6 @@ Public Class EmployeeTests
         Next
     End Sub
 
-    Private Function Column(ByVal grid As DataGridView, ByVal index As Integer) As List(Of String)
-        Dim list As New List(Of String)
-        For Each row As DataGridViewRow In grid.Rows
-            list.Add(row.Cells(index).Value.ToString)
-        Next
-        Return list
-    End Function
-
     ''' <summary>The member ticks of each group row, "1" ticked and "0" not, one character per employee.</summary>
     Private Function Ticks(ByVal grid As DataGridView) As List(Of String)
         Dim list As New List(Of String)

@@ -46,14 +46,6 @@ Public Class ShiftTests
         cells(8).Value = 100
     End Sub
 
-    Private Function Column(ByVal grid As DataGridView, ByVal index As Integer) As List(Of String)
-        Dim list As New List(Of String)
-        For Each row As DataGridViewRow In grid.Rows
-            list.Add(row.Cells(index).FormattedValue.ToString)
-        Next
-        Return list
-    End Function
-
     ''' <summary>Stores Day 08:00-16:00 (interval flag on) and Night 16:00-00:00 to next day, ids 1 and 2.</summary>
     Private Sub SeedShifts()
         Db.Query("insert into banci (name, qishishijian, zhongzhishijian, ciri, fenbu, biaoti, renshu, houju, qianju, xinshui, jiange) values ('Day', '08:00', '16:00', 0, '@alldate@', '@alldate@', 2, 12, 8, 100, 1)")

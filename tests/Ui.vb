@@ -62,6 +62,15 @@ Public Module Ui
         Return window.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(window)
     End Function
 
+    ''' <summary>The shown text of one column of a grid, row by row.</summary>
+    Public Function Column(ByVal grid As DataGridView, ByVal index As Integer) As List(Of String)
+        Dim list As New List(Of String)
+        For Each row As DataGridViewRow In grid.Rows
+            list.Add(row.Cells(index).FormattedValue.ToString)
+        Next
+        Return list
+    End Function
+
     Private Function OpenForms() As List(Of Form)
         Dim list As New List(Of Form)
         For Each f As Form In Application.OpenForms
