@@ -49,7 +49,7 @@ Public Class Form1
     End Sub
 
     Private Sub FormzhuceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FormzhuceToolStripMenuItem.Click
-        Formzhuce.ShowDialog()
+        Formzhuce.Show()
     End Sub
 
 End Class

@@ -18,17 +18,24 @@ Public Class StartTests
 
     <Fact>
     Public Sub RegisterShowsTheTrialAndRefusesAWrongCode()
-        Dim code As String = Nothing, info As String = Nothing
+        Dim code As String = Nothing, info As String = Nothing, closed As Boolean
         Ui.WhenShown(Of Formzhuce)(Sub(f)
                                        code = f.TextBox2.Text
                                        info = f.Label1.Text
                                        f.TextBox1.Text = "WRONG-CODE"
                                        f.Button1.PerformClick()
-                                       f.Close()
+                                       f.Button2.PerformClick()
+                                       closed = True
                                    End Sub)
         Ui.Run(Sub()
                    MyProject.Forms.Form1.Show()
                    MyProject.Forms.Form1.FormzhuceToolStripMenuItem.PerformClick()
+                   Do Until closed
+                       Application.DoEvents()
+                   Loop
+                   ' Closing the Register window opened from the menu leaves the program running.
+                   Assert.True(MyProject.Forms.Form1.Visible)
+                   Assert.True(MyProject.Forms.Form1.MenuStrip1.Enabled)
                    Module1.jiqima()
                End Sub)
         Assert.StartsWith(Module1.macode, code)
