@@ -12,11 +12,18 @@
 '   number columns stay empty.
 ' - a bound grid that loses the focus keeps the edit of its current row open (.NET's row validation
 '   ends it), so a row added and typed in is not in the table when a Save button is clicked.
+' - a sorted list moves a new row when its edit ends (ItemMoved); Mono's grid then rebuilds all its
+'   rows, even while a click is changing its current cell, and the click goes on with a cell of a
+'   dropped row and throws. .NET's grid keeps its rows, which show the list's items by index.
+' - before the grid drops the row of a deleted item, Mono's grid moves its current cell to the next
+'   row and the binding source to that row's index, which after the delete is the row after it;
+'   .NET leaves the binding source on the row the grid shows as current.
 ' The typed DataSet therefore hands its binding sources views that move the binding sources to
-' the row they add (announcing the position again when it was already there) and pass on only the
-' ItemAdded events that add an item; they also watch the grids bound to them, deleting the item of
-' a row a grid dropped, raising RowsAdded for the rows a grid adds, and ending the current row's
-' edit when a grid loses the focus.
+' the row they add (announcing the position again when it was already there), pass on only the
+' ItemAdded events that add an item, and pass on a move as a change of the item; they also watch
+' the grids bound to them, deleting the item of a row a grid dropped, raising RowsAdded for the
+' rows a grid adds, ending the current row's edit when a grid loses the focus, and putting the
+' binding source back on the grid's current row after a delete.
 Imports System.ComponentModel
 
 Partial Public Class paibanDataSet
@@ -124,10 +131,18 @@ Partial Public Class paibanDataSet
 
         Protected Overrides Sub OnListChanged(ByVal e As ListChangedEventArgs)
             If e.ListChangedType = ListChangedType.ItemAdded AndAlso Count = announced Then Exit Sub
+            If e.ListChangedType = ListChangedType.ItemMoved Then e = New ListChangedEventArgs(ListChangedType.ItemChanged, e.NewIndex)
             announced = Count
             MyBase.OnListChanged(e)
             If watched Is Nothing Then Exit Sub ' while DataView's constructor runs
             WatchGrids()
+            If e.ListChangedType = ListChangedType.ItemDeleted Then
+                For Each source In BindingSources()
+                    For Each grid In GridsOf(source.CurrencyManager)
+                        If grid.CurrentCell IsNot Nothing AndAlso grid.CurrentCell.RowIndex < source.Count Then source.Position = grid.CurrentCell.RowIndex
+                    Next
+                Next
+            End If
             If e.ListChangedType = ListChangedType.ItemDeleted OrElse e.ListChangedType = ListChangedType.ItemChanged Then Exit Sub ' the grid's rows stay
             For Each grid In watched
                 Dim rows = BoundRows(grid)

@@ -80,6 +80,25 @@ Public Class EmployeeTests
     End Sub
 
     <Fact>
+    Public Sub NamesEndedWithReturnAreAllSavedWhileTheFirstRowIsClicked()
+        Ui.Run(Sub()
+                   Dim f = OpenEmployees()
+                   Dim grid = f.DataGridView1
+                   Dim processKey = GetType(DataGridView).GetMethod("ProcessDataGridViewKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                   For Each name In {"Anna", "Bob"}
+                       f.Button2.PerformClick()
+                       grid.CurrentCell = grid(1, 0)
+                       grid.BeginEdit(True)
+                       grid.EditingControl.Text = name
+                       processKey.Invoke(grid, {New KeyEventArgs(Keys.Return)})
+                   Next
+                   f.Button1.PerformClick()
+               End Sub)
+        Assert.Empty(Ui.Messages)
+        Assert.Equal({"Anna", "Bob"}, Stored("select name from jibenxinxi order by name"))
+    End Sub
+
+    <Fact>
     Public Sub BadNamesAreRefusedEachWithItsMessage()
         Ui.Run(Sub()
                    Dim f = OpenEmployees()

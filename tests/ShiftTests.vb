@@ -195,6 +195,26 @@ Public Class ShiftTests
         Assert.Equal({"Day", "Night"}, Values("select name from bancimap order by idid"))
     End Sub
 
+    <Fact>
+    Public Sub MappingDeleteRemovesTheReportShiftTheGridShowsCurrent()
+        SeedShifts()
+        Db.Query("update setting1 set yingshe = 'yes'")
+        For Each name In {"A", "B", "C"}
+            Db.Query("insert into bancimap (name) values (?)", name)
+        Next
+        Dim left As List(Of String) = Nothing
+        Ui.WhenShown(Of Formmap)(Sub(m)
+                                     For i = 1 To 2
+                                         m.DataGridView2.CurrentCell = m.DataGridView2(1, 0)
+                                         m.Button2.PerformClick()
+                                     Next
+                                     left = Column(m.DataGridView2, 1)
+                                     m.Close()
+                                 End Sub)
+        Ui.Run(Sub() OpenShifts().Button4.PerformClick())
+        Assert.Equal({"C"}, left)
+    End Sub
+
     Private Function OpenGroups() As Formbancizu
         MyProject.Forms.Form1.Show()
         MyProject.Forms.Form1.FormbancizuToolStripMenuItem.PerformClick()
