@@ -50,11 +50,13 @@ Public Class Formbanci
         End If
         'update bancimap
 
-        bs.MoveLast()
-        ' Writes the last setting1 row. Load and CheckBox1 use the first row, so they agree only
-        ' when the table has one row.
-        drvtemp = bs.Current
-        drvtemp.Row("yingshe") = My.Settings.yingshe
+        ' Writes the last setting1 row, if there is one. Load and CheckBox1 use the first row, so
+        ' they agree only when the table has one row.
+        If bs.Count > 0 Then
+            bs.MoveLast()
+            drvtemp = bs.Current
+            drvtemp.Row("yingshe") = My.Settings.yingshe
+        End If
         bs.EndEdit()
         Setting1TableAdapter.Update(PaibanDataSet1.setting1)
         Setting1TableAdapter.Fill(PaibanDataSet1.setting1)
@@ -213,7 +215,7 @@ Public Class Formbanci
             Try
                 If drv.Row("biaoti") <> "@alldate@" Then
                     riqizubs.Position = riqizubs.Find("idid", drv.Row("biaoti"))
-                    If riqizubs.Position >= 0 Then
+                    If riqizubs.Find("idid", drv.Row("biaoti")) >= 0 Then
                         drvt = riqizubs.Current
                         drv.Row("fenbu") = drvt.Row("riqizumingcheng")
                     Else
@@ -402,7 +404,7 @@ Public Class Formbanci
                 ' biaoti holds the date group's idid, or "@alldate@". It is set on
                 ' BanciBindingSource.Current, so this must run while the edited row is still
                 ' current.
-                If (riqizubs.Count > 0) And (ComboBox1.Text.Contains("@alldate@") = False) Then
+                If (riqizubs.Find("riqizumingcheng", ComboBox1.Text) >= 0) And (ComboBox1.Text.Contains("@alldate@") = False) Then
                     riqizubs.Position = riqizubs.Find("riqizumingcheng", ComboBox1.Text)
 
                     drvtmp = riqizubs.Current

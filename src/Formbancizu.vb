@@ -23,13 +23,12 @@ Public Class Formbancizu
                 Dim b As paibanDataSet.banciRow = bsJ.Row
                 Dim zsJ As DataRowView = zubs.Current
                 Dim z As paibanDataSet.bancizuRow = zsJ.Row
-                ' A failing statement is skipped and the loop carries on. An example is reading an
-                ' empty membership field.
+                ' A failing statement is skipped and the loop carries on.
                 On Error Resume Next
                 ' Membership is stored as "@@" followed by each id and "@@", for example
                 ' "@@1@@11@@". Searching with both delimiters keeps id 1 from matching inside
-                ' "@@11@@".
-                If z.baohanbanci.Contains("@@" & b.idid & "@@") Then
+                ' "@@11@@". An empty membership field reads as "" and ticks nothing.
+                If z("baohanbanci").ToString.Contains("@@" & b.idid & "@@") Then
                     ' Checkbox columns start at index 2, after SN and name. Shift j in bs order is
                     ' column j+1, the same order Load added them.
                     DataGridView1.Rows(i - 1).Cells(j + 1).Value = True
@@ -110,7 +109,7 @@ Public Class Formbancizu
         Next
         ' Starts the copy buffer as all unticked, so Paste before Copy clears the row.
         If DataGridView1.CurrentRow Is Nothing = True Then
-            ReDim a(0)
+            ReDim a(bs.Count)
             a(0) = CType("0", Boolean)
         Else
             ReDim a(DataGridView1.CurrentRow.Cells.Count)

@@ -129,8 +129,8 @@ Public Class Formrenyuanzu
         ididmapindex = -1
         If DataGridView1.CurrentRow Is Nothing Then
             ' a is the Copy Row buffer, one "0" or "1" per checkbox column. It is seeded with "0"
-            ' so Paste Row before any Copy has something to read.
-            ReDim a(0)
+            ' for every employee so Paste Row before any Copy clears the row.
+            ReDim a(bs.Count)
             a(0) = "0"
         Else
             ReDim a(DataGridView1.CurrentRow.Cells.Count)
@@ -143,6 +143,9 @@ Public Class Formrenyuanzu
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         savebiao()
+        ' A refused save leaves the groups' edits pending; their rules are rewritten only once
+        ' the groups are stored.
+        If PaibanDataSet.renyuanzu.GetChanges IsNot Nothing Then Exit Sub
         ididsw()
         ' Add disables Up/Down until a save. That way a swap never records the idid of a row that
         ' has not been stored yet.

@@ -1035,7 +1035,7 @@ Public Class Formriqizu
     ''' are consecutive days.
     ''' </summary>
     Private Sub CheckBox8_MouseClick1(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CheckBox8.MouseClick
-        If ComboBox1.SelectedIndex = 0 Then
+        If ComboBox1.SelectedIndex = 0 Or Val(TextBox1.Text) = 0 Then
             Exit Sub
         End If
         Try

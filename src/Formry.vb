@@ -609,10 +609,11 @@ Public Class Formry
         Next
         bs.EndEdit()
 
-        ' Update writes every pending change in the employee table, including unsaved grid edits,
-        ' not just the imported rows.
+        ' Update writes every pending change in the employee table, including unsaved grid edits
+        ' and moved rows, not just the imported rows, so the moves are applied to the references.
         JibenxinxiTableAdapter.Update(Me.PaibanDataSet.jibenxinxi)
         JibenxinxiTableAdapter.Fill(Me.PaibanDataSet.jibenxinxi)
+        ididsw()
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click

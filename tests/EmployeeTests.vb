@@ -170,6 +170,25 @@ Public Class EmployeeTests
     End Sub
 
     <Fact>
+    Public Sub AnImportAfterMovesKeepsTheRulesOnTheirEmployees()
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "employees-" & Guid.NewGuid().ToString("N") & ".txt")
+        IO.File.WriteAllText(file, "Li")
+        Db.Query("insert into jibenxinxi (ID, name) values (0, 'Li'), (0, 'Wang')")
+        Db.Query("insert into paichutiaojian (renyuan, paizai, renyuanidid, xuandingrenyuanzu) values ('Li', 'not_in', '@1@', 0)")
+        Ui.Run(Sub()
+                   Dim f = OpenEmployees()
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(1)
+                   f.Button6.PerformClick()
+                   ChooseFile(f.op, file)
+                   f.Button7.PerformClick()
+                   f.Close()
+               End Sub)
+        IO.File.Delete(file)
+        Assert.Equal({"Wang", "Li", "Li"}, Stored("select name from jibenxinxi order by idid"))
+        Assert.Equal({"@2@"}, Stored("select renyuanidid from paichutiaojian"))
+    End Sub
+
+    <Fact>
     Public Sub ReducingTheEmployeesStoresTheNewCount()
         Db.Query("insert into jibenxinxi (ID, name) values (0, 'Li'), (0, 'Wang')")
         Ui.Run(Sub()
@@ -234,16 +253,22 @@ Public Class EmployeeTests
     End Sub
 
     <Fact>
-    Public Sub EmptyOrRepeatedGroupNamesAreRefused()
+    Public Sub EmptyOrRepeatedGroupNamesAreRefusedAndTheirMovesKeepTheRules()
+        Db.Query("insert into renyuanzu (name, baohanrenyuan) values ('Day', '@@'), ('Late', '@@')")
+        Db.Query("insert into paichutiaojian (renyuan, paizai, renyuanidid, xuandingrenyuanzu) values ('Day', 'not_in', '@1@', 1)")
         Ui.Run(Sub()
                    Dim f = OpenGroups()
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(1)
+                   f.Button6.PerformClick()
                    AddRows(f.Button2, f.DataGridView1, "Night", "")
                    f.Button1.PerformClick()
-                   f.DataGridView1.Rows(1).Cells(1).Value = "Night"
+                   f.DataGridView1.Rows(3).Cells(1).Value = "Night"
                    f.Button1.PerformClick()
+                   f.Close()
                End Sub)
         Assert.Equal({"Employee_collectionname is not finished,please check.", "The name is repeated,please check."}, Ui.Messages)
-        Assert.Equal(0, Db.Query("select * from renyuanzu").Rows.Count)
+        Assert.Equal({"Day", "Late"}, Stored("select name from renyuanzu order by idid"))
+        Assert.Equal({"@1@"}, Stored("select renyuanidid from paichutiaojian"))
     End Sub
 
     <Fact>

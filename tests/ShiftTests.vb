@@ -62,11 +62,12 @@ Public Class ShiftTests
 
     <Fact>
     Public Sub ShiftsAreSavedWithTheirTimesAndShownAgain()
+        Db.Query("delete from setting1")
         Ui.Run(Sub()
                    Dim f = OpenShifts()
                    AddShift(f, "Day", "08:00", "16:00")
-                   AddShift(f, "Night", "16:00", "00:00", True)
                    f.Button1.PerformClick()
+                   AddShift(f, "Night", "16:00", "00:00", True)
                    f.Close()
                    f = OpenShifts()
                    Assert.Equal({"Day", "Night"}, Column(f.DataGridView1, 0))
@@ -96,6 +97,7 @@ Public Class ShiftTests
     Public Sub TheShiftDayOffersTheDateGroupsAndStoresThePickedOne()
         Dim items As New List(Of String)
         SeedShifts()
+        Db.Query("update banci set biaoti = '9' where name = 'Day'")
         Db.Query("insert into riqizu (riqizumingcheng, baohanriqi) values ('Weekend', '@@')")
         Ui.WhenShown(Of Formriqizu)(Sub(w)
                                         Db.Query("insert into riqizu (riqizumingcheng, baohanriqi) values ('Holidays', '@@')")
@@ -109,14 +111,16 @@ Public Class ShiftTests
                    Next
                    f.ComboBox1.SelectedItem = "...Creat date_collection"
                    items.Add(String.Join(",", f.ComboBox1.Items.Cast(Of Object)))
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(0)
+                   items.Add(CType(f.DataGridView1.Rows(1).DataBoundItem, DataRowView)("biaoti"))
                    PickDay(f, 1, "Weekend")
                    f.Button1.PerformClick()
                    f.Close()
                    items.Add(String.Join(",", Column(OpenShifts().DataGridView1, 4)))
                    MyProject.Forms.Formbanci.Close()
                End Sub)
-        Assert.Equal({"@alldate@", "Weekend", "...Creat date_collection", "@alldate@,Weekend,Holidays,...Creat date_collection", "@alldate@,Weekend"}, items)
-        Assert.Equal({"Day|@alldate@|@alldate@", "Night|Weekend|1"}, Values("select name, fenbu, biaoti from banci order by idid"))
+        Assert.Equal({"@alldate@", "Weekend", "...Creat date_collection", "@alldate@,Weekend,Holidays,...Creat date_collection", "@alldate@", "@alldate@,Weekend"}, items)
+        Assert.Equal({"Day|@alldate@|9", "Night|Weekend|1"}, Values("select name, fenbu, biaoti from banci order by idid"))
     End Sub
 
     <Fact>
@@ -258,7 +262,7 @@ Public Class ShiftTests
     <Fact>
     Public Sub ShiftGroupsMoveDeleteAndCopyTicksFromTheContextMenu()
         SeedShifts()
-        Db.Query("insert into bancizu (bancizumingcheng, baohanbanci) values ('Days', '@@1@@'), ('Nights', '@@2@@'), ('Spare', '@@')")
+        Db.Query("insert into bancizu (bancizumingcheng, baohanbanci) values ('Days', '@@1@@'), ('Nights', '@@2@@'), ('Spare', null)")
         Db.Query("insert into paichutiaojian (renyuan, paizai, banci, banciidid, xuandingbancizu) values ('Li', 'not_in', 'Days', '@1@', 1)")
         Ui.Run(Sub() OpenGroups())
         Ui.Run(Sub()
