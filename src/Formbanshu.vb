@@ -228,8 +228,11 @@ Public Class Formbanshu
 
             cim.Connection = con
             con.Open()
-            cim.ExecuteNonQuery()
-            con.Close()
+            Try
+                cim.ExecuteNonQuery()
+            Finally
+                con.Close()
+            End Try
 
 
         End If

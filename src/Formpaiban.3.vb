@@ -371,9 +371,9 @@ Partial Public Class Formpaiban
                 dataadapter1.UpdateCommand.ExecuteNonQuery()
                 con.Close()
                 '  对于两种情况，进行处理.一种，选定renyuanzu，另外一种，选定person
-                If tiaojian1.xuandingrenyuanzu = False Then
+                If tiaojian1.xuandingrenyuanzu = False And tiaojian1.renyuanidid <> "@allemployee@" Then
                     ' Without a selected person group, the rule's scope is the single person in
-                    ' renyuanidid.
+                    ' renyuanidid, unless it holds the all-employees marker.
                     s = "update zhibandibiao,jibenxinxi where zhibandibiao.xingmingidid = jibenxinxi.idid and jibenxinxi.idid = " + tiaojian1.renyuanidid.Replace("@", "")
                 Else
 
@@ -1047,7 +1047,7 @@ Partial Public Class Formpaiban
                 dsd = tommdiff.TotalHours + banciroow.houju
 
 
-                s = "select * from zhibandibiao where zhibandibiao.riqi = #" + CStr(riqirow.riqi) + "# and zhibandibiao.banciidid = " + CStr(banciroow.idid)
+                s = "select * from zhibandibiao where zhibandibiao.riqi = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "# and zhibandibiao.banciidid = " + CStr(banciroow.idid)
                 con.Open()
                 '以下是对数据表的操作.
                 Me.dataadapter1.SelectCommand.CommandText = s
@@ -1073,23 +1073,23 @@ Partial Public Class Formpaiban
                     ' shift start.
                     If My.Settings.paiban_point = "distance" Then
 
-                        s = "select * from zhibandibiao,jibenxinxi where zhibandibiao.xingmingidid = jibenxinxi.idid and jibenxinxi.jiatingzhuzhi<= " + CStr(lthour) + " and zhibandibiao.riqi = #" + CStr(riqirow.riqi) + "# and zhibandibiao.banciidid =  " + CStr(banciroow.idid) + " and zhibandibiao.shifouzhiban = '2' order by jibenxinxi.qianyibanxuhao, jibenxinxi.worktime,jibenxinxi.zhibancishu,jibenxinxi.julixiangliang,jibenxinxi.sex desc"
+                        s = "select * from zhibandibiao,jibenxinxi where zhibandibiao.xingmingidid = jibenxinxi.idid and jibenxinxi.jiatingzhuzhi<= " + CStr(lthour) + " and zhibandibiao.riqi = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "# and zhibandibiao.banciidid =  " + CStr(banciroow.idid) + " and zhibandibiao.shifouzhiban = '2' order by jibenxinxi.qianyibanxuhao, jibenxinxi.worktime,jibenxinxi.zhibancishu,jibenxinxi.julixiangliang,jibenxinxi.sex desc"
 
                     ElseIf My.Settings.paiban_point = "worktime" Then
 
-                        s = "select * from zhibandibiao,jibenxinxi where zhibandibiao.xingmingidid = jibenxinxi.idid and jibenxinxi.jiatingzhuzhi<= " + CStr(lthour) + " and zhibandibiao.riqi = #" + CStr(riqirow.riqi) + "# and zhibandibiao.banciidid =  " + CStr(banciroow.idid) + " and zhibandibiao.shifouzhiban = '2' order by jibenxinxi.worktime,jibenxinxi.qianyibanxuhao, jibenxinxi.zhibancishu,jibenxinxi.julixiangliang,jibenxinxi.sex desc"
+                        s = "select * from zhibandibiao,jibenxinxi where zhibandibiao.xingmingidid = jibenxinxi.idid and jibenxinxi.jiatingzhuzhi<= " + CStr(lthour) + " and zhibandibiao.riqi = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "# and zhibandibiao.banciidid =  " + CStr(banciroow.idid) + " and zhibandibiao.shifouzhiban = '2' order by jibenxinxi.worktime,jibenxinxi.qianyibanxuhao, jibenxinxi.zhibancishu,jibenxinxi.julixiangliang,jibenxinxi.sex desc"
 
                     ElseIf My.Settings.paiban_point = "times" Then
 
-                        s = "select * from zhibandibiao,jibenxinxi where zhibandibiao.xingmingidid = jibenxinxi.idid and jibenxinxi.jiatingzhuzhi<= " + CStr(lthour) + " and zhibandibiao.riqi = #" + CStr(riqirow.riqi) + "# and zhibandibiao.banciidid =  " + CStr(banciroow.idid) + " and zhibandibiao.shifouzhiban = '2' order by jibenxinxi.zhibancishu,jibenxinxi.qianyibanxuhao, jibenxinxi.worktime,jibenxinxi.julixiangliang,jibenxinxi.sex desc"
+                        s = "select * from zhibandibiao,jibenxinxi where zhibandibiao.xingmingidid = jibenxinxi.idid and jibenxinxi.jiatingzhuzhi<= " + CStr(lthour) + " and zhibandibiao.riqi = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "# and zhibandibiao.banciidid =  " + CStr(banciroow.idid) + " and zhibandibiao.shifouzhiban = '2' order by jibenxinxi.zhibancishu,jibenxinxi.qianyibanxuhao, jibenxinxi.worktime,jibenxinxi.julixiangliang,jibenxinxi.sex desc"
                     ElseIf My.Settings.paiban_point = "every_shift_times" Then
 
-                        s = "select * from zhibandibiao,jibenxinxi where zhibandibiao.xingmingidid = jibenxinxi.idid  and jibenxinxi.jiatingzhuzhi<= " + CStr(lthour) + " and zhibandibiao.riqi = #" + CStr(riqirow.riqi) + "# and  zhibandibiao.banciidid =  " + CStr(banciroow.idid) + " and zhibandibiao.shifouzhiban = '2' order by jibenxinxi.julixiangliang,jibenxinxi.zhibancishu, jibenxinxi.qianyibanxuhao,jibenxinxi.worktime,jibenxinxi.sex desc"
+                        s = "select * from zhibandibiao,jibenxinxi where zhibandibiao.xingmingidid = jibenxinxi.idid  and jibenxinxi.jiatingzhuzhi<= " + CStr(lthour) + " and zhibandibiao.riqi = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "# and  zhibandibiao.banciidid =  " + CStr(banciroow.idid) + " and zhibandibiao.shifouzhiban = '2' order by jibenxinxi.julixiangliang,jibenxinxi.zhibancishu, jibenxinxi.qianyibanxuhao,jibenxinxi.worktime,jibenxinxi.sex desc"
 
                     Else
                         '如果是默认设置,按照dingzhi设置的顺序排序.
 
-                        s = "select * from zhibandibiao,jibenxinxi where zhibandibiao.xingmingidid = jibenxinxi.idid  and jibenxinxi.jiatingzhuzhi<= " + CStr(lthour) + " and zhibandibiao.riqi = #" + CStr(riqirow.riqi) + "# and  zhibandibiao.banciidid =  " + CStr(banciroow.idid) + " and zhibandibiao.shifouzhiban = '2' order by "
+                        s = "select * from zhibandibiao,jibenxinxi where zhibandibiao.xingmingidid = jibenxinxi.idid  and jibenxinxi.jiatingzhuzhi<= " + CStr(lthour) + " and zhibandibiao.riqi = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "# and  zhibandibiao.banciidid =  " + CStr(banciroow.idid) + " and zhibandibiao.shifouzhiban = '2' order by "
                         ' Each digit 0 to 4 in My.Settings.dingzhi sets the rank of one sort key.
                         ' The digit's position picks the key: position 1 is qianyibanxuhao, 2
                         ' worktime, 3 zhibancishu, 4 julixiangliang, and 5 this shift's lxts
@@ -1219,7 +1219,7 @@ Partial Public Class Formpaiban
                                     ' grows by one only when the person's last duty was on another
                                     ' date. With lxzb1 = 2 and the last duty yesterday it becomes
                                     ' 3; after a second shift on the same date it stays 2.
-                                    dataadapter1.UpdateCommand.CommandText = dataadapter1.UpdateCommand.CommandText + "set zhibandibiao.shifouzhiban = '1', jibenxinxi.lxxx1 = 0,jibenxinxi.zbcs = jibenxinxi.zbcs + 1, jibenxinxi.zuijinzhibanshijian = #" + CStr(riqirow.riqi) + "#, jibenxinxi.lxzb1 = (jibenxinxi.lxzb1 + 1) * (0-Not(jibenxinxi.zuijinzhibanshijian = #" + CStr(riqirow.riqi) + "# )) + jibenxinxi.lxzb1 * (0-(jibenxinxi.zuijinzhibanshijian = #" + CStr(riqirow.riqi) + "# )) ,jibenxinxi.qianyibanxuhao = " + CStr(paiban) + ",jibenxinxi.zhibancishu = jibenxinxi.zhibancishu + 1,jibenxinxi.worktime = jibenxinxi.worktime + " + CStr(dbl1) + ",jibenxinxi.jiatingzhuzhi = " + CStr(dsd) + ",jibenxinxi.id = jibenxinxi.id + 1,lxts.col" + CStr(banciroow.idid) + " = " + CStr(paiban) + ",lxbs.col" + CStr(banciroow.idid) + " = lxbs.col" + CStr(banciroow.idid) + " + 1,lxbsmap.colmap" & drv4.Row("idid") & " = lxbsmap.colmap" & drv4.Row("idid") & " + 1,jibenxinxi.sex = jibenxinxi.sex + (zhibandibiao.banciidid * zhibandibiao.banciidid),jibenxinxi.julixiangliang = jibenxinxi.julixiangliang + " & banciroow.xinshui & " "
+                                    dataadapter1.UpdateCommand.CommandText = dataadapter1.UpdateCommand.CommandText + "set zhibandibiao.shifouzhiban = '1', jibenxinxi.lxxx1 = 0,jibenxinxi.zbcs = jibenxinxi.zbcs + 1, jibenxinxi.zuijinzhibanshijian = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "#, jibenxinxi.lxzb1 = (jibenxinxi.lxzb1 + 1) * (0-Not(jibenxinxi.zuijinzhibanshijian = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "# )) + jibenxinxi.lxzb1 * (0-(jibenxinxi.zuijinzhibanshijian = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "# )) ,jibenxinxi.qianyibanxuhao = " + CStr(paiban) + ",jibenxinxi.zhibancishu = jibenxinxi.zhibancishu + 1,jibenxinxi.worktime = jibenxinxi.worktime + " + CStr(dbl1) + ",jibenxinxi.jiatingzhuzhi = " + CStr(dsd) + ",jibenxinxi.id = jibenxinxi.id + 1,lxts.col" + CStr(banciroow.idid) + " = " + CStr(paiban) + ",lxbs.col" + CStr(banciroow.idid) + " = lxbs.col" + CStr(banciroow.idid) + " + 1,lxbsmap.colmap" & drv4.Row("idid") & " = lxbsmap.colmap" & drv4.Row("idid") & " + 1,jibenxinxi.sex = jibenxinxi.sex + (zhibandibiao.banciidid * zhibandibiao.banciidid),jibenxinxi.julixiangliang = jibenxinxi.julixiangliang + " & banciroow.xinshui & " "
 
                                     con.Open()
                                     '以下是对数据表的操作.
@@ -1268,7 +1268,7 @@ Partial Public Class Formpaiban
                                 ' it becomes 4; otherwise (0 - True) = 1 restarts it at 1. zbid
                                 ' and zbmin are then overwritten, so on a later shift the x2 test
                                 ' compares against the minimum of this block.
-                                dataadapter1.UpdateCommand.CommandText = dataadapter1.UpdateCommand.CommandText + " set zhibandibiao.shifouzhiban = '1', jibenxinxi.zbcs = ( 0 -(jibenxinxi.zbid = '" + maptbname + "'  )) *(jibenxinxi.zbcs + 1) + (0-(jibenxinxi.zbid <> '" + maptbname + "' )), jibenxinxi.zbid = '" + maptbname + "' ,jibenxinxi.zbmin =  " + CStr(zuixiaozbs) + " ,jibenxinxi.zuijinzhibanshijian = #" + CStr(riqirow.riqi) + "#, jibenxinxi.lxzb1 = (jibenxinxi.lxzb1 + 1)*(0-Not(jibenxinxi.zuijinzhibanshijian = #" + CStr(riqirow.riqi) + "# )) + jibenxinxi.lxzb1 * (0-(jibenxinxi.zuijinzhibanshijian = #" + CStr(riqirow.riqi) + "# )),jibenxinxi.qianyibanxuhao = " + CStr(paiban) + ",jibenxinxi.zhibancishu = jibenxinxi.zhibancishu + 1,jibenxinxi.worktime = jibenxinxi.worktime + " + CStr(dbl1) + ",jibenxinxi.jiatingzhuzhi = " + CStr(dsd) + ",jibenxinxi.id = jibenxinxi.id + 1,lxbs.col" + CStr(banciroow.idid) + " = lxbs.col" + CStr(banciroow.idid) + " + 1,lxts.col" + CStr(banciroow.idid) + " = " + CStr(paiban) + ",lxbsmap.colmap" & drv4.Row("idid") & " = lxbsmap.colmap" & drv4.Row("idid") & " + 1,jibenxinxi.sex = jibenxinxi.sex + (zhibandibiao.banciidid * zhibandibiao.banciidid),jibenxinxi.lxxx1 = 0 ,jibenxinxi.julixiangliang = jibenxinxi.julixiangliang + " & banciroow.xinshui & " "
+                                dataadapter1.UpdateCommand.CommandText = dataadapter1.UpdateCommand.CommandText + " set zhibandibiao.shifouzhiban = '1', jibenxinxi.zbcs = ( 0 -(jibenxinxi.zbid = '" + maptbname + "'  )) *(jibenxinxi.zbcs + 1) + (0-(jibenxinxi.zbid <> '" + maptbname + "' )), jibenxinxi.zbid = '" + maptbname + "' ,jibenxinxi.zbmin =  " + CStr(zuixiaozbs) + " ,jibenxinxi.zuijinzhibanshijian = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "#, jibenxinxi.lxzb1 = (jibenxinxi.lxzb1 + 1)*(0-Not(jibenxinxi.zuijinzhibanshijian = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "# )) + jibenxinxi.lxzb1 * (0-(jibenxinxi.zuijinzhibanshijian = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "# )),jibenxinxi.qianyibanxuhao = " + CStr(paiban) + ",jibenxinxi.zhibancishu = jibenxinxi.zhibancishu + 1,jibenxinxi.worktime = jibenxinxi.worktime + " + CStr(dbl1) + ",jibenxinxi.jiatingzhuzhi = " + CStr(dsd) + ",jibenxinxi.id = jibenxinxi.id + 1,lxbs.col" + CStr(banciroow.idid) + " = lxbs.col" + CStr(banciroow.idid) + " + 1,lxts.col" + CStr(banciroow.idid) + " = " + CStr(paiban) + ",lxbsmap.colmap" & drv4.Row("idid") & " = lxbsmap.colmap" & drv4.Row("idid") & " + 1,jibenxinxi.sex = jibenxinxi.sex + (zhibandibiao.banciidid * zhibandibiao.banciidid),jibenxinxi.lxxx1 = 0 ,jibenxinxi.julixiangliang = jibenxinxi.julixiangliang + " & banciroow.xinshui & " "
 
                                 con.Open()
                                 '以下是对数据表的操作.
@@ -1308,7 +1308,7 @@ Partial Public Class Formpaiban
                                 Else
                                     dataadapter1.UpdateCommand.CommandText = dataadapter1.UpdateCommand.CommandText.Replace("jibenxinxi.julixiangliang", "lxbs.col" + CStr(banciroow.idid))
                                 End If
-                                dataadapter1.UpdateCommand.CommandText = dataadapter1.UpdateCommand.CommandText + " set zhibandibiao.shifouzhiban = '1', jibenxinxi.zbcs = ( 0 -(jibenxinxi.zbid = '" + maptbname + "'  )) *(jibenxinxi.zbcs + 1) + (0-(jibenxinxi.zbid <> '" + maptbname + "' )), jibenxinxi.zuijinzhibanshijian = #" + CStr(riqirow.riqi) + "#,jibenxinxi.lxzb1= (jibenxinxi.lxzb1 + 1)*(0-Not(jibenxinxi.zuijinzhibanshijian = #" + CStr(riqirow.riqi) + "# )) + jibenxinxi.lxzb1 * (0-(jibenxinxi.zuijinzhibanshijian = #" + CStr(riqirow.riqi) + "# )),jibenxinxi.zbid = '" + maptbname + "' ,jibenxinxi.zbmin = " + CStr(zuixiaozbs) + " ,jibenxinxi.qianyibanxuhao = " + CStr(paiban) + ",jibenxinxi.zhibancishu = jibenxinxi.zhibancishu + 1,jibenxinxi.worktime = jibenxinxi.worktime + " + CStr(dbl1) + ",jibenxinxi.jiatingzhuzhi = " + CStr(dsd) + ",jibenxinxi.id = jibenxinxi.id + 1,lxbs.col" + CStr(banciroow.idid) + " = lxbs.col" + CStr(banciroow.idid) + " + 1,lxts.col" + CStr(banciroow.idid) + " = " + CStr(paiban) + ",lxbsmap.colmap" & drv4.Row("idid") & " = lxbsmap.colmap" & drv4.Row("idid") & " + 1,jibenxinxi.sex = jibenxinxi.sex + (zhibandibiao.banciidid * zhibandibiao.banciidid),jibenxinxi.lxxx1 = 0 ,jibenxinxi.julixiangliang = jibenxinxi.julixiangliang + " & banciroow.xinshui & " "
+                                dataadapter1.UpdateCommand.CommandText = dataadapter1.UpdateCommand.CommandText + " set zhibandibiao.shifouzhiban = '1', jibenxinxi.zbcs = ( 0 -(jibenxinxi.zbid = '" + maptbname + "'  )) *(jibenxinxi.zbcs + 1) + (0-(jibenxinxi.zbid <> '" + maptbname + "' )), jibenxinxi.zuijinzhibanshijian = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "#,jibenxinxi.lxzb1= (jibenxinxi.lxzb1 + 1)*(0-Not(jibenxinxi.zuijinzhibanshijian = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "# )) + jibenxinxi.lxzb1 * (0-(jibenxinxi.zuijinzhibanshijian = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "# )),jibenxinxi.zbid = '" + maptbname + "' ,jibenxinxi.zbmin = " + CStr(zuixiaozbs) + " ,jibenxinxi.qianyibanxuhao = " + CStr(paiban) + ",jibenxinxi.zhibancishu = jibenxinxi.zhibancishu + 1,jibenxinxi.worktime = jibenxinxi.worktime + " + CStr(dbl1) + ",jibenxinxi.jiatingzhuzhi = " + CStr(dsd) + ",jibenxinxi.id = jibenxinxi.id + 1,lxbs.col" + CStr(banciroow.idid) + " = lxbs.col" + CStr(banciroow.idid) + " + 1,lxts.col" + CStr(banciroow.idid) + " = " + CStr(paiban) + ",lxbsmap.colmap" & drv4.Row("idid") & " = lxbsmap.colmap" & drv4.Row("idid") & " + 1,jibenxinxi.sex = jibenxinxi.sex + (zhibandibiao.banciidid * zhibandibiao.banciidid),jibenxinxi.lxxx1 = 0 ,jibenxinxi.julixiangliang = jibenxinxi.julixiangliang + " & banciroow.xinshui & " "
 
                                 con.Open()
                                 '以下是对数据表的操作.
@@ -1348,7 +1348,7 @@ Partial Public Class Formpaiban
                                 Else
                                     dataadapter1.UpdateCommand.CommandText = dataadapter1.UpdateCommand.CommandText.Replace("jibenxinxi.julixiangliang", "lxbs.col" + CStr(banciroow.idid))
                                 End If
-                                dataadapter1.UpdateCommand.CommandText = dataadapter1.UpdateCommand.CommandText + " set zhibandibiao.shifouzhiban = '1', jibenxinxi.zbcs = ( 0 -(jibenxinxi.zbid = '" + maptbname + "'  )) *(jibenxinxi.zbcs + 1) + (0-(jibenxinxi.zbid <> '" + maptbname + "' )), jibenxinxi.zuijinzhibanshijian = #" + CStr(riqirow.riqi) + "#, jibenxinxi.lxzb1=(jibenxinxi.lxzb1 + 1)*(0-Not(jibenxinxi.zuijinzhibanshijian = #" + CStr(riqirow.riqi) + "# )) + jibenxinxi.lxzb1 * (0-(jibenxinxi.zuijinzhibanshijian = #" + CStr(riqirow.riqi) + "# )),jibenxinxi.zbid = '" + maptbname + "' ,jibenxinxi.zbmin = " + CStr(zuixiaozbs) + " ,jibenxinxi.qianyibanxuhao = " + CStr(paiban) + ",jibenxinxi.zhibancishu = jibenxinxi.zhibancishu + 1,jibenxinxi.worktime = jibenxinxi.worktime + " + CStr(dbl1) + ",jibenxinxi.jiatingzhuzhi = " + CStr(dsd) + ",jibenxinxi.id = jibenxinxi.id + 1,lxbs.col" + CStr(banciroow.idid) + " = lxbs.col" + CStr(banciroow.idid) + " + 1,lxts.col" + CStr(banciroow.idid) + " = " + CStr(paiban) + ",lxbsmap.colmap" & drv4.Row("idid") & " = lxbsmap.colmap" & drv4.Row("idid") & " + 1,jibenxinxi.sex = jibenxinxi.sex + (zhibandibiao.banciidid * zhibandibiao.banciidid),jibenxinxi.lxxx1 = 0 ,jibenxinxi.julixiangliang = jibenxinxi.julixiangliang + " & banciroow.xinshui & " "
+                                dataadapter1.UpdateCommand.CommandText = dataadapter1.UpdateCommand.CommandText + " set zhibandibiao.shifouzhiban = '1', jibenxinxi.zbcs = ( 0 -(jibenxinxi.zbid = '" + maptbname + "'  )) *(jibenxinxi.zbcs + 1) + (0-(jibenxinxi.zbid <> '" + maptbname + "' )), jibenxinxi.zuijinzhibanshijian = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "#, jibenxinxi.lxzb1=(jibenxinxi.lxzb1 + 1)*(0-Not(jibenxinxi.zuijinzhibanshijian = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "# )) + jibenxinxi.lxzb1 * (0-(jibenxinxi.zuijinzhibanshijian = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "# )),jibenxinxi.zbid = '" + maptbname + "' ,jibenxinxi.zbmin = " + CStr(zuixiaozbs) + " ,jibenxinxi.qianyibanxuhao = " + CStr(paiban) + ",jibenxinxi.zhibancishu = jibenxinxi.zhibancishu + 1,jibenxinxi.worktime = jibenxinxi.worktime + " + CStr(dbl1) + ",jibenxinxi.jiatingzhuzhi = " + CStr(dsd) + ",jibenxinxi.id = jibenxinxi.id + 1,lxbs.col" + CStr(banciroow.idid) + " = lxbs.col" + CStr(banciroow.idid) + " + 1,lxts.col" + CStr(banciroow.idid) + " = " + CStr(paiban) + ",lxbsmap.colmap" & drv4.Row("idid") & " = lxbsmap.colmap" & drv4.Row("idid") & " + 1,jibenxinxi.sex = jibenxinxi.sex + (zhibandibiao.banciidid * zhibandibiao.banciidid),jibenxinxi.lxxx1 = 0 ,jibenxinxi.julixiangliang = jibenxinxi.julixiangliang + " & banciroow.xinshui & " "
 
                                 con.Open()
                                 '以下是对数据表的操作.
@@ -1406,7 +1406,7 @@ Partial Public Class Formpaiban
                         ' In this last pass zbcs and lxzb1 grow only when lxxx1 = 0, meaning no
                         ' rest day since the last duty; after any rest day both restart at 1. For
                         ' example, zbcs = 2 becomes 3 with lxxx1 = 0, and 1 with lxxx1 = 1.
-                        dataadapter1.UpdateCommand.CommandText = dataadapter1.UpdateCommand.CommandText + "  set zhibandibiao.shifouzhiban = '1', jibenxinxi.zbcs = (0-(jibenxinxi.lxxx1 = 0)) * (jibenxinxi.zbcs + 1) +(0-(jibenxinxi.lxxx1 <> 0)) ,jibenxinxi.zbid = '" + maptbname + "' ,jibenxinxi.zbmin = " + CStr(zuixiaozbs) + " , jibenxinxi.zuijinzhibanshijian = #" + CStr(riqirow.riqi) + "#, jibenxinxi.lxzb1 = ((0-(jibenxinxi.lxxx1 = 0))*((jibenxinxi.lxzb1 + 1) * (0-Not(jibenxinxi.zuijinzhibanshijian = #" + CStr(riqirow.riqi) + "# )) + jibenxinxi.lxzb1 * (0-(jibenxinxi.zuijinzhibanshijian = #" + CStr(riqirow.riqi) + "# ))))+(0-(jibenxinxi.lxxx1 <> 0)),jibenxinxi.qianyibanxuhao = " + CStr(paiban) + ",jibenxinxi.zhibancishu = jibenxinxi.zhibancishu + 1,jibenxinxi.worktime = jibenxinxi.worktime + " + CStr(dbl1) + ",jibenxinxi.jiatingzhuzhi = " + CStr(dsd) + ",jibenxinxi.id = jibenxinxi.id + 1,lxbs.col" + CStr(banciroow.idid) + " = lxbs.col" + CStr(banciroow.idid) + " + 1,lxts.col" + CStr(banciroow.idid) + " = " + CStr(paiban) + ",lxbsmap.colmap" & drv4.Row("idid") & " = lxbsmap.colmap" & drv4.Row("idid") & " + 1,jibenxinxi.sex = jibenxinxi.sex + (zhibandibiao.banciidid * zhibandibiao.banciidid),jibenxinxi.lxxx1 = 0,jibenxinxi.julixiangliang = jibenxinxi.julixiangliang + " & banciroow.xinshui & " "
+                        dataadapter1.UpdateCommand.CommandText = dataadapter1.UpdateCommand.CommandText + "  set zhibandibiao.shifouzhiban = '1', jibenxinxi.zbcs = (0-(jibenxinxi.lxxx1 = 0)) * (jibenxinxi.zbcs + 1) +(0-(jibenxinxi.lxxx1 <> 0)) ,jibenxinxi.zbid = '" + maptbname + "' ,jibenxinxi.zbmin = " + CStr(zuixiaozbs) + " , jibenxinxi.zuijinzhibanshijian = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "#, jibenxinxi.lxzb1 = ((0-(jibenxinxi.lxxx1 = 0))*((jibenxinxi.lxzb1 + 1) * (0-Not(jibenxinxi.zuijinzhibanshijian = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "# )) + jibenxinxi.lxzb1 * (0-(jibenxinxi.zuijinzhibanshijian = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "# ))))+(0-(jibenxinxi.lxxx1 <> 0)),jibenxinxi.qianyibanxuhao = " + CStr(paiban) + ",jibenxinxi.zhibancishu = jibenxinxi.zhibancishu + 1,jibenxinxi.worktime = jibenxinxi.worktime + " + CStr(dbl1) + ",jibenxinxi.jiatingzhuzhi = " + CStr(dsd) + ",jibenxinxi.id = jibenxinxi.id + 1,lxbs.col" + CStr(banciroow.idid) + " = lxbs.col" + CStr(banciroow.idid) + " + 1,lxts.col" + CStr(banciroow.idid) + " = " + CStr(paiban) + ",lxbsmap.colmap" & drv4.Row("idid") & " = lxbsmap.colmap" & drv4.Row("idid") & " + 1,jibenxinxi.sex = jibenxinxi.sex + (zhibandibiao.banciidid * zhibandibiao.banciidid),jibenxinxi.lxxx1 = 0,jibenxinxi.julixiangliang = jibenxinxi.julixiangliang + " & banciroow.xinshui & " "
 
                         con.Open()
                         '以下是对数据表的操作.
@@ -1425,7 +1425,7 @@ bianji:
                 ' Shifts are joined to bancimap by name, so a shift whose bancimapname has no
                 ' entry never reaches the report. Because select * spans several tables, the
                 ' shared idid column is read as "bancimap.idid".
-                comm.CommandText = "select * from zhibandibiao,jibenxinxi,banci,bancimap where zhibandibiao.banciidid = banci.idid and banci.bancimapname = bancimap.name and zhibandibiao.xingmingidid = jibenxinxi.idid and  shifouzhiban = '1' and riqi = #" + CStr(riqirow.riqi) + "# and banciidid = " + CStr(banciroow.idid)
+                comm.CommandText = "select * from zhibandibiao,jibenxinxi,banci,bancimap where zhibandibiao.banciidid = banci.idid and banci.bancimapname = bancimap.name and zhibandibiao.xingmingidid = jibenxinxi.idid and  shifouzhiban = '1' and riqi = #" + Format(riqirow.riqi, "yyyy-MM-dd") + "# and banciidid = " + CStr(banciroow.idid)
 
                 da.SelectCommand = comm
 
@@ -1458,7 +1458,7 @@ bianji:
             comm.Connection = Me.con
             ' Everyone without a duty on this date counts a rest day: lxxx1 grows and lxzb1
             ' restarts. This depends on every assignment setting zuijinzhibanshijian to the date.
-            comm.CommandText = "select * from jibenxinxi where   jibenxinxi.zuijinzhibanshijian <> #" + CStr(riqirow.riqi) + "#"
+            comm.CommandText = "select * from jibenxinxi where   jibenxinxi.zuijinzhibanshijian <> #" + Format(riqirow.riqi, "yyyy-MM-dd") + "#"
             dataset3 = New DataSet
             bscontrol = New BindingSource
 
@@ -1474,7 +1474,7 @@ bianji:
                 drv5.Row("rest") = drv5.Row("rest") & "  " & drv3.Row("name")
                 bscontrol.MoveNext()
             Next x
-            dataadapter1.UpdateCommand.CommandText = "update jibenxinxi set jibenxinxi.lxxx1 = jibenxinxi.lxxx1 + 1,jibenxinxi.lxzb1 = 0,jibenxinxi.banshukongjian = jibenxinxi.banshukongjian + 1  where   jibenxinxi.zuijinzhibanshijian <> #" + CStr(riqirow.riqi) + "#"
+            dataadapter1.UpdateCommand.CommandText = "update jibenxinxi set jibenxinxi.lxxx1 = jibenxinxi.lxxx1 + 1,jibenxinxi.lxzb1 = 0,jibenxinxi.banshukongjian = jibenxinxi.banshukongjian + 1  where   jibenxinxi.zuijinzhibanshijian <> #" + Format(riqirow.riqi, "yyyy-MM-dd") + "#"
 
             con.Open()
             '以下是对数据表的操作.

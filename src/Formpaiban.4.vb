@@ -20,9 +20,9 @@ Partial Public Class Formpaiban
         Dim cbs2 As OleDb.OleDbCommandBuilder
         myds = New DataSet
         cbs = New OleDb.OleDbCommand
-        ' Applies to the whole method: a failing ALTER, query or file step does not stop the run,
-        ' and every later statement still executes.
-        On Error Resume Next
+        ' Applies to the whole method: a failing ALTER, query or file step stops the rebuild with
+        ' its message, so the old file is not replaced when compacting fails.
+        On Error GoTo shibai
 
 
         ' The command builder only supplies insert, update and delete statements where these are
@@ -181,7 +181,7 @@ Partial Public Class Formpaiban
             cbs.CommandType = CommandType.Text
             cbs.Connection = con
 
-            cbs.CommandText = "select * from zhibandibiao,jibenxinxi where zhibandibiao.xingmingidid = jibenxinxi.idid and  not shifouzhiban = '1' and riqi = ? group by xingmingidid"
+            cbs.CommandText = "select jibenxinxi.name from zhibandibiao,jibenxinxi where zhibandibiao.xingmingidid = jibenxinxi.idid and  not shifouzhiban = '1' and riqi = ? group by xingmingidid, jibenxinxi.name"
             cbs.Parameters.Clear()
             cbs.Parameters.AddWithValue("@riqi", rowview3.Row("riqi"))
 
@@ -234,7 +234,7 @@ Partial Public Class Formpaiban
         For ii = 1 To bsbanci.Count
             rowview2 = bsbanci.Current
             DataGridView1.Columns.Add("banci" & ii, rowview2.Row.Item("name"))
-            DataGridView1.Columns("banci" & ii).DataPropertyName = "@" & rowview2.Row.Item("name")
+            DataGridView1.Columns("banci" & ii).DataPropertyName = rowview2.Row.Item("name")
 
             bsbanci.MoveNext()
             Application.DoEvents()
@@ -249,6 +249,10 @@ Partial Public Class Formpaiban
                 DataGridView1.Columns("riqi").DefaultCellStyle.Format = "dddd"
             End If
         End If
+        Exit Sub
+shibai:
+        con.Close()
+        MsgBox(Err.Description)
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As System.EventArgs) Handles Button4.Click

@@ -335,14 +335,15 @@ Partial Public Class Formpaiban
                     dba.CommandText = "SELECT   riqi as  employee" & s2 & " INTO   [Excel 8.0;DATABASE=" & sf2.FileName & "].[Sheet1] FROM report2"
                 End If
             End If
-            ' Errors from the dialog, the file deletion or the export query end up in the empty
-            ' Catch below and are not shown.
+            ' Errors from the dialog, the file deletion or the export query end up in the Catch
+            ' below, which closes the connection and shows them.
             dba.Connection = con
             con.Open()
             dba.ExecuteNonQuery()
             con.Close()
         Catch ex As Exception
-
+            con.Close()
+            MsgBox(ex.Message)
         End Try
     End Sub
 

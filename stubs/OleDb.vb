@@ -315,7 +315,7 @@ Namespace Global.System.Data.OleDb
                 End While
                 If j < 0 Then Throw New InvalidOperationException("Syntax error in query expression '" & sql & "'.")
                 Dim literal = sql.Substring(i, j - i + 1)
-                If kind = 3 Then literal = "'" & Jet.DateText(Jet.ParseDate(literal.Trim("#"c))) & "'"
+                If kind = 3 Then literal = "'" & Jet.DateText(Date.Parse(literal.Trim("#"c), CultureInfo.InvariantCulture)) & "'" ' as Jet: month first, whatever the regional format
                 masked.Append(Mask(literal))
                 i = j + 1
             End While
@@ -369,7 +369,7 @@ Namespace Global.System.Data.OleDb
             Return d.ToString(DateFormat, CultureInfo.InvariantCulture)
         End Function
 
-        ' A stored date, or a #date# literal written with CStr (current culture).
+        ' A stored date.
         Public Function ParseDate(text As String) As Date
             Dim d As Date
             If TryParseDate(text, d) Then Return d

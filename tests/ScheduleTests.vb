@@ -158,6 +158,21 @@ Public Class ScheduleTests
     End Sub
 
     <Fact>
+    Public Sub ADayFirstRegionalDateFormatBuildsTheSameTable()
+        Ui.Run(Sub()
+                   Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+                   Try
+                       Build()
+                   Finally
+                       Threading.Thread.CurrentThread.CurrentCulture = culture
+                   End Try
+               End Sub)
+        Assert.Empty(Ui.Messages)
+        Assert.Equal(21, Duties().Count)
+    End Sub
+
+    <Fact>
     Public Sub TooFewPeopleForAShiftStopsTheBuildWithItsDateAndName()
         Db.Query("update banci set renshu = 5 where name = 'Day'")
         Ui.Run(Sub() Assert.False(Build().DataGridView1.Visible))
