@@ -4,6 +4,7 @@
 ' Jet SQL the program sends is translated (JetSql) before SQLite runs it. Only the members the
 ' program calls are declared.
 '   Dates are stored as text 'yyyy-MM-dd HH:mm:ss' (literals, parameters and dataset writes alike).
+'   A #date# literal is read as Jet reads it, month first, whatever the regional format.
 '   Booleans are stored as Jet stores them: True = -1, False = 0.
 '   A "select *" over several tables names a column found in more than one of them "table.column".
 Imports System.Data.Common
