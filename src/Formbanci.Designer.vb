@@ -25,7 +25,7 @@ Partial Class Formbanci
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Formbanci))
         Me.ComboBox1 = New System.Windows.Forms.ComboBox
         Me.DateTimePicker1 = New System.Windows.Forms.DateTimePicker
-        Me.DataGridView1 = New System.Windows.Forms.DataGridView
+        Me.DataGridView1 = New EditorGridView
         Me.BanciBindingSource = New System.Windows.Forms.BindingSource(Me.components)
         Me.PaibanDataSet = New auto_shifts_table.paibanDataSet
         Me.Button1 = New System.Windows.Forms.Button

@@ -8,7 +8,10 @@
 '   refilled and the grid leaves its current cell) is written to the row's old item, which throws;
 '   .NET's cell keeps such a value itself. Formmap's Ok refills the shifts while the grid's current
 '   cell is the report-shift cell, whose CellLeave writes the editor's text back.
-' A form whose grid meets this creates it as this one in its designer.
+' - the grid raises no CellLeave for its current cell when the focus leaves it (a click on a
+'   button); .NET's grid does, so a form whose CellLeave writes its editor back (Formmap's list,
+'   Formbanci's time picker and date-group list) has it written before the button's click runs.
+' A form whose grid meets these creates it as this one in its designer.
 Public Class EditorGridView
     Inherits DataGridView
 
@@ -25,6 +28,11 @@ Public Class EditorGridView
 
     Protected Overrides Sub OnScroll(ByVal e As ScrollEventArgs)
         If Not resizing Then MyBase.OnScroll(e)
+    End Sub
+
+    Protected Overrides Sub OnLeave(ByVal e As EventArgs)
+        If CurrentCell IsNot Nothing Then OnCellLeave(New DataGridViewCellEventArgs(CurrentCell.ColumnIndex, CurrentCell.RowIndex))
+        MyBase.OnLeave(e)
     End Sub
 
     Protected Overrides Sub OnColumnAdded(ByVal e As DataGridViewColumnEventArgs)

@@ -80,6 +80,20 @@ Public Class ShiftTests
     End Sub
 
     <Fact>
+    Public Sub ATimeStillInItsPickerIsStoredWhenSaveTakesTheFocus()
+        SeedShifts()
+        Ui.Run(Sub()
+                   Dim f = OpenShifts()
+                   f.DataGridView1.Focus()
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(1)
+                   f.DateTimePicker1.Value = CDate("2009-1-1 11:00")
+                   f.Button1.Focus()
+                   f.Button1.PerformClick()
+               End Sub)
+        Assert.Equal({"Day|11:00", "Night|16:00"}, Values("select name, qishishijian from banci order by idid"))
+    End Sub
+
+    <Fact>
     Public Sub ShiftSaveRefusesAnEmptyCellAndARepeatedName()
         Ui.Run(Sub()
                    Dim f = OpenShifts()
