@@ -1,4 +1,4 @@
-' Stand-in for two faults of Mono's DataGridView that stop a form moving its own editor over the
+' Stand-in for faults of Mono's DataGridView that stop a form moving its own editor over the
 ' grid's cells (Formmap's report-shift list):
 ' - every resize raises Scroll (its OnResize replays the scroll bars' unchanged positions through
 '   OnScroll), from the first Size the designer sets on; .NET's grid raises Scroll only when its
@@ -11,6 +11,10 @@
 ' - the grid raises no CellLeave for its current cell when the focus leaves it (a click on a
 '   button); .NET's grid does, so a form whose CellLeave writes its editor back (Formmap's list,
 '   Formbanci's time picker and date-group list) has it written before the button's click runs.
+' - when its list's position is moved by code, the grid raises CellLeave for the old row after the
+'   position has moved; .NET's grid raises none there. Such a form's CellLeave would write the
+'   editor's stale value onto the row moved to (Formbanci's Back and moves, Formmap's Ok), so a
+'   bound grid raises CellLeave only while the position is still the row being left.
 ' A form whose grid meets these creates it as this one in its designer.
 Public Class EditorGridView
     Inherits DataGridView
@@ -33,6 +37,10 @@ Public Class EditorGridView
     Protected Overrides Sub OnLeave(ByVal e As EventArgs)
         If CurrentCell IsNot Nothing Then OnCellLeave(New DataGridViewCellEventArgs(CurrentCell.ColumnIndex, CurrentCell.RowIndex))
         MyBase.OnLeave(e)
+    End Sub
+
+    Protected Overrides Sub OnCellLeave(ByVal e As DataGridViewCellEventArgs)
+        If DataSource Is Nothing OrElse BindingContext(DataSource, DataMember).Position = e.RowIndex Then MyBase.OnCellLeave(e)
     End Sub
 
     Protected Overrides Sub OnColumnAdded(ByVal e As DataGridViewColumnEventArgs)

@@ -163,15 +163,49 @@ Public Class ShiftTests
     End Sub
 
     <Fact>
+    Public Sub MoveUpWithAStartTimeCellCurrentMovesTheWholeShift()
+        SeedShifts()
+        Ui.Run(Sub()
+                   Dim f = OpenShifts()
+                   f.DataGridView1.Focus()
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(1)
+                   f.Button7.Focus()
+                   f.Button7.PerformClick()
+                   f.Button1.Focus()
+                   f.Button1.PerformClick()
+               End Sub)
+        Assert.Equal({"Night|16:00", "Day|08:00"}, Values("select name, qishishijian from banci order by idid"))
+    End Sub
+
+    <Fact>
+    Public Sub BackWithTheLastShiftDayCellCurrentKeepsEachShiftsDateGroup()
+        SeedShifts()
+        Db.Query("insert into riqizu (riqizumingcheng, baohanriqi) values ('Weekend', '@@')")
+        Db.Query("insert into riqizu (riqizumingcheng, baohanriqi) values ('Workdays', '@@')")
+        Db.Query("update banci set fenbu = 'Weekend', biaoti = '1' where name = 'Day'")
+        Db.Query("update banci set fenbu = 'Workdays', biaoti = '2' where name = 'Night'")
+        Ui.Run(Sub()
+                   Dim f = OpenShifts()
+                   f.DataGridView1.Focus()
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(4)
+                   f.Button5.Focus()
+                   f.Button5.PerformClick()
+               End Sub)
+        Assert.Equal({"Day|Weekend|1", "Night|Workdays|2"}, Values("select name, fenbu, biaoti from banci order by idid"))
+    End Sub
+
+    <Fact>
     Public Sub MappingOffMakesOneReportShiftPerShiftAndFormmapSetsItWhenOn()
         Ui.WhenShown(Of Formmap)(Sub(m)
                                      m.Button5.PerformClick()
                                      m.Button1.PerformClick()
                                      m.DataGridView2.Rows(2).Cells(1).Value = "Duty"
+                                     m.DataGridView1.Focus()
                                      For row = 0 To 1
                                          m.DataGridView1.CurrentCell = m.DataGridView1.Rows(row).Cells(1)
                                          m.ComboBox1.SelectedItem = "Duty"
                                      Next
+                                     m.Button3.Focus()
                                      m.Button3.PerformClick()
                                  End Sub)
         Dim before As List(Of String) = Nothing
