@@ -1,5 +1,5 @@
 ' Stand-in for faults of Mono's DataGridView that stop a form moving its own editor over the
-' grid's cells (Formmap's report-shift list):
+' grid's cells (Formmap's report-shift list, Formbanci's time picker and date-group list):
 ' - every resize raises Scroll (its OnResize replays the scroll bars' unchanged positions through
 '   OnScroll), from the first Size the designer sets on; .NET's grid raises Scroll only when its
 '   view scrolls. Formmap's Scroll handler replays the cell last entered, which no grid has entered
